@@ -1,0 +1,53 @@
+Partial Class TORLEVO
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Settings_RestoreFromHD_Button As System.Windows.Forms.Button
+    Friend WithEvents GroupBox_BoardEEPROM As System.Windows.Forms.GroupBox
+    Friend WithEvents Settings_Save2EEPROM_Button As System.Windows.Forms.Button
+    Friend WithEvents Settings_RestoreFromEEPROM_Button As System.Windows.Forms.Button
+    Friend WithEvents BoardSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EEPROMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveBoardRuntimeSettingsToEEPROMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestoreBoardSettingsFromEEPROMToBoardRuntimeMemoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileSystemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveBoardRuntimeSettingsToPCFileSystemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestoreBoardSettingsFromPCFileSystemToBoardRuntimeMemoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SuppressBoardCommunicationsPopupDialogsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage_OutputTrigger As System.Windows.Forms.TabPage
+    Friend WithEvents triggerstate_Label As System.Windows.Forms.Label
+    Friend WithEvents exttrigger_Button As System.Windows.Forms.Button
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents BlackbodyCalculatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents trigdelay_min_Button As System.Windows.Forms.Button
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents trigdelay_2ms_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_1ms_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_500us_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_200us_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_100us_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_10ms_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_5ms_Button As System.Windows.Forms.Button
+    Friend WithEvents trigdelay_max_Button As System.Windows.Forms.Button
+    Friend WithEvents NoPlot_CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents WriteBoardInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage_UserEEPROM As System.Windows.Forms.TabPage
+    Friend WithEvents EEPROM_TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EE_charcount_label As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents EE_ReadFile_Button As System.Windows.Forms.Button
+    Friend WithEvents EE_Read_Button As System.Windows.Forms.Button
+    Friend WithEvents EE_storeTextBox_Button As System.Windows.Forms.Button
+    Friend WithEvents EE_storeFile_Button As System.Windows.Forms.Button
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents caltime_TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Directgrab_Button As System.Windows.Forms.Button
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents numframes2grab_TextBox As System.Windows.Forms.TextBox
+End Class

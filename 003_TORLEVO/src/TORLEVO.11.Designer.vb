@@ -1,0 +1,56 @@
+Partial Class TORLEVO
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dataPostCorr_RadioButton As RadioButton
+    Friend WithEvents dataRAW_RadioButton As RadioButton
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Label69 As Label
+    Friend WithEvents grabbingframe_Label As Label
+    Friend WithEvents UpdateTECStatus_Button As Button
+    Friend WithEvents TEC_RestoreSetPoint_Button As Button
+    Friend WithEvents TEC_StoreSetPoint_Button As Button
+    Friend WithEvents grabspeed_TextBox As TextBox
+    Friend WithEvents Label74 As Label
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents AutoPostOffsetCorrect_CheckBox As CheckBox
+    Friend WithEvents debug_readcoeff_Button As Button
+    Friend WithEvents debug_coeff_ComboBox As ComboBox
+    Friend WithEvents debug_pixel_ComboBox As ComboBox
+    Friend WithEvents debug_Label77 As Label
+    Friend WithEvents debug_Label76 As Label
+    Friend WithEvents debug_writecoeff_Button As Button
+    Friend WithEvents debug_coeff_set_Button As Button
+    Friend WithEvents exttriggerEnabled_CheckBox As CheckBox
+    Friend WithEvents Label78 As Label
+    Friend WithEvents Label_BrdSettings As Label
+    Friend WithEvents Label_BadPixelComms As Label
+    Friend WithEvents Label_Readoutsettings As Label
+    Friend WithEvents BlockRead_BackgroundWorker As ComponentModel.BackgroundWorker
+    Friend WithEvents EE_ClearTextBox_Button As Button
+    Friend WithEvents SyncOutputTrigger_ComboBox As ComboBox
+    Friend WithEvents Label75 As Label
+    Friend WithEvents TabPage_Pushbroom As TabPage
+    Friend WithEvents Label76 As Label
+    Friend WithEvents setpbwidth_ComboBox As ComboBox
+    Friend WithEvents Pushbroom_PictureBox As PictureBox
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents rainbow_RadioButton As RadioButton
+    Friend WithEvents greyscale_RadioButton As RadioButton
+    Friend WithEvents SavePBImage_Button As Button
+    Friend WithEvents PBoffset_TrackBar As TrackBar
+    Friend WithEvents PBgain_TrackBar As TrackBar
+    Friend WithEvents Label80 As Label
+    Friend WithEvents Label77 As Label
+    Friend WithEvents pboffset_TextBox As TextBox
+    Friend WithEvents pbgain_TextBox As TextBox
+    Friend WithEvents pbReset_Button As Button
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents diverging_RadioButton As RadioButton
+    Friend WithEvents ModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PixelModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SpectrometerModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SetSpectrometerWavelengthRangeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PBBot_label As Label
+    Friend WithEvents PBTop_label As Label
+    Friend WithEvents DisplayDetectorResponseUniformityToolStripMenuItem As ToolStripMenuItem
+End Class

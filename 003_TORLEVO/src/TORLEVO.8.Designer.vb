@@ -1,0 +1,54 @@
+Partial Class TORLEVO
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TEC_Polling_CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents tec_Installed_Label As System.Windows.Forms.Label
+    Friend WithEvents ResetXY_Button As System.Windows.Forms.Button
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents TabPage_TECData As System.Windows.Forms.TabPage
+    Friend WithEvents TECDataLogging2File_Button As System.Windows.Forms.Button
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents convertTECdatafile_Button As System.Windows.Forms.Button
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents PixelStreamDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayDataAcquisitionDialogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReadBinaryDataFileHeaderInformationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertBinaryDataFileToCSVFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TECDataLoggingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayTECDataLoggingDialogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertSavedTECBinaryFileToCSVFormatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pixel_Label As System.Windows.Forms.Label
+    Friend WithEvents pixel_graph_ComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents pixel_stddev_TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents pixel_mean_TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents pixel_value_TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents samplenumber_ComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents SaveGraphImageToJPGFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveGraphImageToPNGFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveTECDataGraphImageToJPGToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveTECDataGraphImageToPNGFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents savetecchart_png_Button As System.Windows.Forms.Button
+    Friend WithEvents savepixelchart_png_Button As System.Windows.Forms.Button
+    Friend WithEvents savetecchart_jpg_Button As System.Windows.Forms.Button
+    Friend WithEvents savepixelchart_jpg_Button As System.Windows.Forms.Button
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents TabPage_BoardSettings As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents OnPlaneCorrBox As System.Windows.Forms.GroupBox
+    Friend WithEvents calibratewithskim_Button As System.Windows.Forms.Button
+    Friend WithEvents calibratewithoutskim_Button As System.Windows.Forms.Button
+    Friend WithEvents postprocess_gainandoffset_Button As System.Windows.Forms.Button
+    Friend WithEvents postprocess_offsetonly_Button As System.Windows.Forms.Button
+    Friend WithEvents clearuniformity_Button As System.Windows.Forms.Button
+    Friend WithEvents globaloffset_Label As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+End Class

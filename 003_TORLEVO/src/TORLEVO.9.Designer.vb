@@ -1,0 +1,50 @@
+Partial Class TORLEVO
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents globaloffset_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents setoffset2zero_Button As System.Windows.Forms.Button
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents setgain2one_Button As System.Windows.Forms.Button
+    Friend WithEvents globalgain_Label As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents globalgain_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents global2default_Button As System.Windows.Forms.Button
+    Friend WithEvents offsetcorrlevel_CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Yaxis_max_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents Yaxis_min_Trackbar As System.Windows.Forms.TrackBar
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents undographzoom_Button As System.Windows.Forms.Button
+    Friend WithEvents savecoeffdata_Button As System.Windows.Forms.Button
+    Friend WithEvents restorecoeffdata_Button As System.Windows.Forms.Button
+    Friend WithEvents clearROICCoeff_Button As System.Windows.Forms.Button
+    Friend WithEvents GSKAutoLabel As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents pixeldatatype_Label As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents inttime_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents ReadoutStart_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents ReadoutStop_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents triggerdelay_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents CalibrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OnPlaneCalibrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OffsetCalibrationWithoutGlobalSkimToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OffsetCalibrationWithGlobalSkimToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearOnPlaneOffsetCoefficientsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OffPlanePostProcessingCalibrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PerPixelOffsetCorrectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PerPixelGainAndOffsetCalibrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearCalibrationCoefficientsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetGlobalGainAndOffsetToDefaultToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DACVH_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents DACVL_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents GSKIM_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents DetBias_TrackBar As System.Windows.Forms.TrackBar
+    Friend WithEvents SaveCalibrationCoefficientsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestoreCalibrationCoefficientsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox_BoardFileSystem As System.Windows.Forms.GroupBox
+    Friend WithEvents Settings_Save2HD_Button As System.Windows.Forms.Button
+End Class
