@@ -871,8 +871,9 @@ Public Class ArrayBoardR6
         If boardnumber < 0 Then boardnumber = 0
         If boardnumber > Founddevices Then boardnumber = Founddevices
         USBWriteBuffer(0) = 70
+        USBWriteBuffer(1) = fastreadflag
         pipeID = &H1
-        BytestoWrite = 1
+        BytestoWrite = 2
         USBboard(boardnumber).WritePipe(pipeID, USBWriteBuffer, BytestoWrite, BytesTransferred, IntPtr.Zero)
         pipeID = &H81
         BytestoRead = 64
@@ -2081,7 +2082,7 @@ Public Class ArrayBoardR6
 
     Public Function WriteBoardInfo(boardnumber As Integer, passwrd As String, boardserial As Integer, firmwarechksum As Integer, boardrev As Integer, TECInstalled As Integer) As Integer Implements iArrayBoardR6.WriteBoardInfo
         ' A wrong password returns 0 with no dialog, before any connection check.
-        If passwrd <> "BOARD_INFO_PASSWORD" Then
+        If passwrd <> "dietcoke" Then
             Return 0
         End If
         If BoardsConnected = False Then Return 0

@@ -1,0 +1,44 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Answers the message boxes and dialogs that a job opens on the test's thread. A WinForms timer, which
+''' ticks inside the dialog's own modal loop, finds each open dialog and hands it to Answer: by default it
+''' clicks the button whose text is the next of the given answers (or "OK"), and records the message.
+''' </summary>
+Public Class DialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents Ticker As New Timer With {.Interval = 30}
+    Private ReadOnly answers As Queue(Of String)
+    Private ReadOnly owner As Form
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>Optional: takes a dialog that is not a message box and answers it; returns True when done.</summary>
+    Public Handler As Func(Of Form, Boolean)
+
+    Public Sub New(Optional owner As Form = Nothing, Optional answers As String() = Nothing)
+        Me.owner = owner
+        Me.answers = New Queue(Of String)(If(answers, New String() {}))
+        Ticker.Start()
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse f Is owner Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), f.Text))
+                Dim wanted = If(answers.Count > 0, answers.Dequeue(), "OK")
+                Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = wanted)
+                If button IsNot Nothing Then button.PerformClick() Else f.Close()
+            ElseIf Handler IsNot Nothing Then
+                Handler(f)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Stop()
+        Ticker.Dispose()
+    End Sub
+End Class
