@@ -63,7 +63,7 @@ Public Class DarkCurrentUniformityForm
         Me.Darkgraph.PeGrid.Style = GridStyle.Dot
 
         ' The fixed Y range of -10 to 270 keeps the 0-255 coefficient range in view with a margin.
-        Me.Darkgraph.PeGrid.Configure.ManualScaleControlY = Gigasoft.ProEssentials.Enums.ManualScaleControl.MinAndMax
+        Me.Darkgraph.PeGrid.Configure.ManualScaleControlY = Gigasoft.ProEssentials.Enums.ManualScaleControl.MinMax
         Me.Darkgraph.PeGrid.Configure.ManualMinY = -10
         Me.Darkgraph.PeGrid.Configure.ManualMaxY = 270
 

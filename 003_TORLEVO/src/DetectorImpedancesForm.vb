@@ -62,7 +62,7 @@ Public Class DetectorImpedancesForm
         Me.DetectorImpedancesgraph.PeData.AutoScaleData = True
         Me.DetectorImpedancesgraph.PeData.ScaleForYData = 0
 
-        Me.DetectorImpedancesgraph.PeUserInterface.Allow.Zooming = Gigasoft.ProEssentials.Enums.AllowZooming.HorizontalAndVertical
+        Me.DetectorImpedancesgraph.PeUserInterface.Allow.Zooming = Gigasoft.ProEssentials.Enums.AllowZooming.HorzAndVert
         Me.DetectorImpedancesgraph.PeUserInterface.Scrollbar.ScrollingHorzZoom = True
         Me.DetectorImpedancesgraph.PeUserInterface.Scrollbar.ScrollingVertZoom = True
 

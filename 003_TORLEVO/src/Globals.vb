@@ -131,6 +131,7 @@ Module Globals
     Public WavelengthMax As Single
     Public WavelengthMin As Single
     Public WavelengthInc As Single
+    Public Const Last_Wavelength_Chan As Int32 = 255 'last pixel channel
 
     Public Ladd As Int32
     Public Radd As Int32

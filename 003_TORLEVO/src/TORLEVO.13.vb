@@ -127,9 +127,9 @@ Partial Public Class TORLEVO
                 abdoutput.Write(BoardSettingsArray(fh2))
             Next fh2
             'Write the TEC settings on the board - setpoint, on or off, Stability/Settling/Mixed
-            abdoutput.Write(TECSetPoint)
-            abdoutput.Write(TEC_PowerState)
-            abdoutput.Write(TECstatus_Stability)
+            abdoutput.Write(ArrayBoardData.TECSetPoint)
+            abdoutput.Write(ArrayBoardData.TEC_PowerState)
+            abdoutput.Write(ArrayBoardData.TECstatus_Stability)
             'Writes out if it saved in RAW format or converted to radiance with calibration if it was "RAW" or "Photons"
             If dataRAW_RadioButton.Checked = True Then
                 abdoutput.Write(CInt(0))
@@ -186,21 +186,21 @@ Partial Public Class TORLEVO
 
             ' VB Timer counts seconds since midnight. Elapsed and remaining times are differences
             ' of two Timer readings.
-            Dim starttimevar As Double = Timer
+            Dim starttimevar As Double = DateAndTime.Timer
             ' This loop ends only when the worker sets D_CompleteFlag to 1. DoEvents keeps the
             ' form painting and responding while the grab runs on the worker.
             While DGrabData.D_CompleteFlag = 0             'wait here until the acquisition flag is set from the background worker thread
                 If DGrabData.D_triggerenabled = 1 Then    'triggered mode
-                    tempvar = Timer - starttimevar
+                    tempvar = DateAndTime.Timer - starttimevar
                     DataGrabWait.timemonitor_label.Text = "Elapsed Time (Sec): " + Str(Int(tempvar))
                 Else                            'non-triggered mode (button grab)
                     ' At trackbar values of 203 and above, the estimate with the smaller per-frame
                     ' overhead is used.
                     If inttime_TrackBar.Value >= 203 Then
-                        tempvar = timevar_estimate_triggered - (Timer - starttimevar)      'for times > 350 msec
+                        tempvar = timevar_estimate_triggered - (DateAndTime.Timer - starttimevar)      'for times > 350 msec
                         DataGrabWait.timemonitor_label.Text = "Estimated Time Left (Sec): " + Str(Int(tempvar))
                     Else
-                        tempvar = timevar_estimate_timed - (Timer - starttimevar)      'for < 350 msec (1 channel mode or readout time is dominant part of frame time at high gain)
+                        tempvar = timevar_estimate_timed - (DateAndTime.Timer - starttimevar)      'for < 350 msec (1 channel mode or readout time is dominant part of frame time at high gain)
                         DataGrabWait.timemonitor_label.Text = "Estimated Time Left (Sec): " + Str(Int(tempvar))
                     End If
                 End If
@@ -241,7 +241,7 @@ Partial Public Class TORLEVO
             For I1 = 0 To DGrabData.D_frames2grab - 1                                           'each frame grabbed will have an additional trigger time at the end giving the total length of the trigger period used to read the data out
                 ' This stamps the time at which the frame is written to the file, read when the
                 ' loop reaches it.
-                abdoutput.Write(CSng(Timer))             'write each the time each frame was collected (resolution is 1/64 Hz or rounded to nearest 16 msec)
+                abdoutput.Write(CSng(DateAndTime.Timer))             'write each the time each frame was collected (resolution is 1/64 Hz or rounded to nearest 16 msec)
                 abdoutput.Write(DGrabData.D_TrigDataArray(I1))
                 'write all the frames to the file (for now set for each second frame or each channel grabbed)
                 For I2 = 0 To 255
@@ -309,12 +309,12 @@ Partial Public Class TORLEVO
         If DirData.D_triggerenabled = 1 Then        'Grab the triggered block of data to a 2d array and data array until complete
 
             'THE FUNCTION CALL WITH THE TRIGGER DATA ALLOWS ONE TRIGGER DELAY TIME PER FRAME TO BE STORED AS WELL
-            DirData.D_CommsResult = GetDataFrames_ExtTrigger(DirData.D_activeboard, DirData.D_frames2grab, DirData.D_BigDataArray, DirData.D_tdelta, DirData.D_TrigDataArray)
+            DirData.D_CommsResult = BoardComs.GetDataFrames_ExtTrigger(DirData.D_activeboard, DirData.D_frames2grab, DirData.D_BigDataArray, DirData.D_tdelta, DirData.D_TrigDataArray)
 
         Else     'Grab the not triggered block of data to a 2d array and data array until complete (currently only up to 700 frames possible?)
 
             'THE FUNCTION CALL WITHOUT THE TRIGGER DATA ONLY STORES ONE TRIGGER DELAY RECORDED AT THE BEGINNING OF THE FRAME ACQUISITION
-            DirData.D_CommsResult = GetDataFrames(DirData.D_activeboard, DirData.D_frames2grab, DirData.D_BigDataArray, DirData.D_tdelta)
+            DirData.D_CommsResult = BoardComs.GetDataFrames(DirData.D_activeboard, DirData.D_frames2grab, DirData.D_BigDataArray, DirData.D_tdelta)
 
         End If
         ' The flag is set after D_CommsResult is assigned, so the waiting loop always sees the
@@ -379,7 +379,7 @@ Partial Public Class TORLEVO
         If NumBoards <> 0 Then
             ' comstat is cleared first so it holds only this call's result.
             comstat = 0
-            comstat = WriteBoardInfo(activeboard, Info_WritePassword, Info_BoardSerial, Info_FirmwareRev, Info_BoardVersion, Info_TECInstalledFlag)
+            comstat = BoardComs.WriteBoardInfo(activeboard, Info_WritePassword, Info_BoardSerial, Info_FirmwareRev, Info_BoardVersion, Info_TECInstalledFlag)
             MsgBox("Board Info Written to Board", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Board Info Written")
         Else
             MsgBox("No Boards Connected", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Write Board Info Failure")
@@ -443,11 +443,11 @@ Partial Public Class TORLEVO
         'write the length bytes to 2000-2001 in the EEPROM
         comstat = 0
         ' EEPROM layout: text at 0 to 1999, length at 2000 and 2001, x-axis mode at 2006.
-        comstat = EEPROM_UserData_Write(activeboard, 2000, 2, ByteArray2)
+        comstat = BoardComs.EEPROM_UserData_Write(activeboard, 2000, 2, ByteArray2)
 
         'write the bytestring to the EEPROM here
         comstat = 0
-        comstat = EEPROM_UserData_Write(activeboard, 0, lengthvar, ByteArray)
+        comstat = BoardComs.EEPROM_UserData_Write(activeboard, 0, lengthvar, ByteArray)
     End Sub
 
     Private Sub EE_Read_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EE_Read_Button.Click
@@ -465,7 +465,7 @@ Partial Public Class TORLEVO
 
         'Read the length from the EEPROM
         comstat = 0
-        comstat = EEPROM_UserData_Read(activeboard, 2000, 2, ByteArray2)
+        comstat = BoardComs.EEPROM_UserData_Read(activeboard, 2000, 2, ByteArray2)
         ' The high byte is at 2000 and the low byte at 2001. For example, 4 * 256 + 210 = 1234.
         strlength = ByteArray2(0) * 256 + ByteArray2(1)     'get the length of the string to be displayed
         ' This cap keeps the read inside the 2000-byte text area whatever the two length bytes
@@ -476,7 +476,7 @@ Partial Public Class TORLEVO
 
         'Read the string from the EEPROM here
         comstat = 0
-        comstat = EEPROM_UserData_Read(activeboard, 0, strlength, ByteArray)
+        comstat = BoardComs.EEPROM_UserData_Read(activeboard, 0, strlength, ByteArray)
         ' The whole 2001-byte buffer is decoded. Bytes past strlength stay zero and decode as
         ' U+0000 characters.
         EEPROM_TextBox.Text = System.Text.Encoding.UTF8.GetString(ByteArray)
@@ -573,16 +573,16 @@ Partial Public Class TORLEVO
 
         'This command reads back the values & updates locally, but to reset read back into the DarkSkim vals must
         'use the Darkskim read back the values function to do that
-        comstat = ReadBackDACCoeff(activeboard, PixelSkimVal)          'reads back the 16 bit values from the DAC registers - calling this should not reset the local array values
+        comstat = BoardComs.ReadBackDACCoeff(activeboard, ArrayBoardData.PixelSkimVal)          'reads back the 16 bit values from the DAC registers - calling this should not reset the local array values
 
         For i1 = 0 To 255
             ' Int drops any fractional part of each value read back.
-            DarkSkimValues(i1) = Int(PixelSkimVal(i1))   'make all the local array points equal to the 16 bit values read back from the DACs
+            DarkSkimValues(i1) = Int(ArrayBoardData.PixelSkimVal(i1))   'make all the local array points equal to the 16 bit values read back from the DACs
         Next i1
     End Sub
 
     Private Sub debug_coeffset_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles debug_coeff_set_Button.Click
-        PixelSkimVal(CInt(debug_pixel_ComboBox.SelectedItem)) = debug_coeff_ComboBox.SelectedItem
+        ArrayBoardData.PixelSkimVal(CInt(debug_pixel_ComboBox.SelectedItem)) = debug_coeff_ComboBox.SelectedItem
     End Sub
 
     Private Sub debug_writecoeff_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles debug_writecoeff_Button.Click
@@ -592,9 +592,9 @@ Partial Public Class TORLEVO
 
         comstat = 0
         ' The coefficients are written first and UpdateDACCoeff is called after.
-        comstat = WriteDACCoeff(activeboard, PixelSkimVal)
+        comstat = BoardComs.WriteDACCoeff(activeboard, ArrayBoardData.PixelSkimVal)
         comstat = 0
-        comstat = UpdateDACCoeff(activeboard)
+        comstat = BoardComs.UpdateDACCoeff(activeboard)
     End Sub
 #End Region
 
@@ -761,7 +761,7 @@ Partial Public Class TORLEVO
         'Write the mode to the board eeprom here (0 = Pixel #, 1 = Wavelength(nm)
         If NumBoards <> 0 Then
             comstat = 0
-            comstat = EEPROM_UserData_Write(activeboard, 2006, 1, writebytearray)      'This should be done each time the mode has changed and stays constant per board (Address 2006  PIXEL array board EEPROM)
+            comstat = BoardComs.EEPROM_UserData_Write(activeboard, 2006, 1, writebytearray)      'This should be done each time the mode has changed and stays constant per board (Address 2006  PIXEL array board EEPROM)
         End If
 
     End Sub
@@ -794,7 +794,7 @@ Partial Public Class TORLEVO
         'Write the mode to the board eeprom here (0 = Pixel #, 1 = Wavelength(nm)
         If NumBoards <> 0 Then
             comstat = 0
-            comstat = EEPROM_UserData_Write(activeboard, 2006, 1, writebytearray)      'This should be done each time the mode has changed and stays constant per board (Address 2006  PIXEL array board EEPROM)
+            comstat = BoardComs.EEPROM_UserData_Write(activeboard, 2006, 1, writebytearray)      'This should be done each time the mode has changed and stays constant per board (Address 2006  PIXEL array board EEPROM)
         End If
 
     End Sub
@@ -809,7 +809,7 @@ Partial Public Class TORLEVO
 
         Dim readbytearray(0) As Byte
         comstat = 0
-        comstat = EEPROM_UserData_Read(activeboard, 2006, 1, readbytearray)
+        comstat = BoardComs.EEPROM_UserData_Read(activeboard, 2006, 1, readbytearray)
         ' Only a stored 0 selects pixel mode. Any other byte value selects spectrometer mode.
         If readbytearray(0) = 0 Then
             PixelModeToolStripMenuItem.Checked = True       'Select this menu item

@@ -129,10 +129,10 @@ Partial Public Class TORLEVO
         Dim Temp As Double
         Dim Curr As Double
 
-        Curr = System.Math.Abs(TEC_ITEC)
+        Curr = System.Math.Abs(ArrayBoardData.TEC_ITEC)
         ' The absolute values only pick the axis range; the signed readings are what get plotted,
         ' which is why every range is symmetric about zero.
-        Temp = System.Math.Abs(TEC_TMON)
+        Temp = System.Math.Abs(ArrayBoardData.TEC_TMON)
         TECStripchart.PeConfigure.PrepareImages = True
         TECStripchart.PeData.ScaleForYData = 0
 
@@ -195,8 +195,8 @@ Partial Public Class TORLEVO
         TECdata2(0) = TECsamplenumber
         TECdata2(1) = TECsamplenumber
 
-        TECdata1(0) = TEC_TMON
-        TECdata1(1) = TEC_ITEC
+        TECdata1(0) = ArrayBoardData.TEC_TMON
+        TECdata1(1) = ArrayBoardData.TEC_ITEC
 
         Api.PEvsetW(TECStripchart.PeSpecial.HObject, 3276, TECdata1, 1)
         Api.PEvsetW(TECStripchart.PeSpecial.HObject, 3658, TECdata2, 1)
@@ -296,14 +296,14 @@ Partial Public Class TORLEVO
         ' before another connect is possible.
         If NumBoards = 0 Then
 
-            NumBoards = Connect_Boards() 'this is used to connect with boards using dll file
+            NumBoards = BoardComs.Connect_Boards() 'this is used to connect with boards using dll file
             If NumBoards <> 0 Then 'successful connection with array board at least one board connected
                 For i As Integer = 0 To NumBoards - 1 'Displays information of the boards connected
-                    ReadBoardInfo(i, boardinfo, firmwarenumberdate, boardtyp, modelnum, serial, firmwarenumb, temp1, TECInstalledFlag)
+                    BoardComs.ReadBoardInfo(i, boardinfo, firmwarenumberdate, boardtyp, modelnum, serial, firmwarenumb, temp1, ArrayBoardData.TECInstalledFlag)
                     If firmwarenumb > 900 Then
                         boardtyp = "PELRETOR InGaAs Array Board"
                     End If
-                    If TECInstalledFlag = 1 Then
+                    If ArrayBoardData.TECInstalledFlag = 1 Then
                         firmware = "Yes"
                     Else
                         firmware = "No"
@@ -356,7 +356,7 @@ Partial Public Class TORLEVO
             activeboard = 0
             ' Resetting the count to 0 is what lets connect2daboards connect again.
             NumBoards = 0
-            Close_Boards()
+            BoardComs.Close_Boards()
         End If
 
     End Sub
@@ -368,7 +368,7 @@ Partial Public Class TORLEVO
 
         If NumBoards <> 0 Then
             comstat = 0
-            comstat = ReadBackSettings(activeboard, DaReadBackSettings)
+            comstat = BoardComs.ReadBackSettings(activeboard, DaReadBackSettings)
 
             ' All 23 read-back values are copied so the plot routines can use index 2, the readout
             ' order, without another board read.
@@ -489,18 +489,18 @@ Partial Public Class TORLEVO
             ' Both plot routines divide every sample by this value.
             ConversionReference = DaReadBackSettings(15) 'this is reference voltage
 
-            If TECInstalledFlag = 1 Then
+            If ArrayBoardData.TECInstalledFlag = 1 Then
                 UpdateTEC_StatusInfo() 'reads TEC status
                 comstat = 0
-                comstat = TECooler_Read_TEC_Setpoint(activeboard, TECSetPoint)
-                tecsetpoint_TrackBar.Value = TECSetPoint
+                comstat = BoardComs.TECooler_Read_TEC_Setpoint(activeboard, ArrayBoardData.TECSetPoint)
+                tecsetpoint_TrackBar.Value = ArrayBoardData.TECSetPoint
                 ' Int rounds down, so this truncates to two decimals toward negative infinity:
                 ' 12.349 gives 12.34 and -12.341 gives -12.35.
-                ArrayTemperature = Int(ComputeTECSetPointTemp(TECSetPoint, 1) * 100.0) / 100.0
-                tecsetpoint_TextBox.Text = Str(Int(ComputeTECSetPointTemp(TECSetPoint, 1) * 100) / 100)
+                ArrayTemperature = Int(ComputeTECSetPointTemp(ArrayBoardData.TECSetPoint, 1) * 100.0) / 100.0
+                tecsetpoint_TextBox.Text = Str(Int(ComputeTECSetPointTemp(ArrayBoardData.TECSetPoint, 1) * 100) / 100)
                 ' Polling is only switched on here when the cooler is already powered; otherwise
                 ' the checkbox is left as it was.
-                If TEC_PowerState = 1 Then
+                If ArrayBoardData.TEC_PowerState = 1 Then
                     TEC_Polling_CheckBox.Checked = True 'start recording TECmon and TECctrl if it was already turned on and TE polling slow or fast is enabled
                     UpdateTEC_PollingState()
                 End If

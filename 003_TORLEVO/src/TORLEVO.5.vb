@@ -54,7 +54,7 @@ Partial Public Class TORLEVO
         querybrd_ListBox.Items.Clear()
         activeboard = boardcoms_active_ComboBox.SelectedIndex
 
-        BoardComs.ReadBoardInfo(activeboard, usbvid, usbpid, prodname, manfname, serialnumb, firmwarenumb, prodyr, TECInstalledFlag)
+        BoardComs.ReadBoardInfo(activeboard, usbvid, usbpid, prodname, manfname, serialnumb, firmwarenumb, prodyr, ArrayBoardData.TECInstalledFlag)
 
         ' Firmware numbers above 900 pick the other board type. That type changes the well
         ' capacitance table, the integration time formula and its 12-count minimum.
@@ -69,12 +69,12 @@ Partial Public Class TORLEVO
         len1 = fwnumb.Length
         ' Turns the firmware number into dotted form from its last two digits, e.g. 1234 gives
         ' "12.3.4". It needs at least three digits, or Left gets a negative length.
-        fwnumb = Left(fwnumb, len1 - 2) + "." + Mid(fwnumb, len1 - 1, 1) + "." + Right(fwnumb, 1)
+        fwnumb = Strings.Left(fwnumb, len1 - 2) + "." + Mid(fwnumb, len1 - 1, 1) + "." + Strings.Right(fwnumb, 1)
 
         prodrev = Trim(Str(prodyr))
         len2 = prodrev.Length
         ' Same dotted split for the board revision, e.g. 205 gives "2.0.5".
-        prodrev = Left(prodrev, len2 - 2) + "." + Mid(prodrev, len2 - 1, 1) + "." + Right(prodrev, 1)
+        prodrev = Strings.Left(prodrev, len2 - 2) + "." + Mid(prodrev, len2 - 1, 1) + "." + Strings.Right(prodrev, 1)
 
         ' Pads the serial to four digits, e.g. 7 gives "0007" and 42 gives "0042". The later tests
         ' overwrite the earlier ones, so keep them in ascending order.
@@ -90,7 +90,7 @@ Partial Public Class TORLEVO
         querybrd_ListBox.Items.Insert(3, "Serial # = " + prodsernumb)
         querybrd_ListBox.Items.Insert(4, "Firmware # = " + fwnumb)
         querybrd_ListBox.Items.Insert(5, "Board Rev # = " + prodrev)
-        If (TECInstalledFlag = 1) Then
+        If (ArrayBoardData.TECInstalledFlag = 1) Then
             querybrd_ListBox.Items.Insert(6, "TEC Installed")
         Else
             querybrd_ListBox.Items.Insert(6, "TEC NOT Installed")
@@ -100,16 +100,16 @@ Partial Public Class TORLEVO
         ' The current settings are read back before the TEC controls are set, so the UI matches
         ' the newly selected board.
         ReadBackDaSettings()
-        SetTecControlsState(TECInstalledFlag)
-        If (TECInstalledFlag = 1) Then
+        SetTecControlsState(ArrayBoardData.TECInstalledFlag)
+        If (ArrayBoardData.TECInstalledFlag = 1) Then
             UpdateTEC_StatusInfo()
 
             comstat = 0
-            comstat = BoardComs.TECooler_Read_TEC_Setpoint(activeboard, TECSetPoint)
-            tecsetpoint_TrackBar.Value = TECSetPoint
+            comstat = BoardComs.TECooler_Read_TEC_Setpoint(activeboard, ArrayBoardData.TECSetPoint)
+            tecsetpoint_TrackBar.Value = ArrayBoardData.TECSetPoint
             ' Int rounds down, so a negative temperature goes one step more negative, e.g. -5.678
             ' gives -5.68.
-            tecsetpoint_TextBox.Text = Str(Int(ComputeTECSetPointTemp(TECSetPoint, 1) * 100.0) / 100.0)   'Truncate
+            tecsetpoint_TextBox.Text = Str(Int(ComputeTECSetPointTemp(ArrayBoardData.TECSetPoint, 1) * 100.0) / 100.0)   'Truncate
 
         End If
 

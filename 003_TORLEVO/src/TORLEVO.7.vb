@@ -40,10 +40,10 @@ Partial Public Class TORLEVO
             comstat = 0
 
             If triggerEnabled = 1 Then
-                comstat = GetData_ExtTrigger(activeboard, MuxDataArray, TrigPolarity_Readback)
+                comstat = BoardComs.GetData_ExtTrigger(activeboard, ArrayBoardData.MuxDataArray, ArrayBoardData.TrigPolarity_Readback)
                 If comstat <> 1 Then igettrigfail = igettrigfail + 1
             Else
-                comstat = GetData(activeboard, MuxDataArray)
+                comstat = BoardComs.GetData(activeboard, ArrayBoardData.MuxDataArray)
                 If comstat <> 1 Then igetdatafail = igetdatafail + 1
             End If
 
@@ -68,19 +68,19 @@ Partial Public Class TORLEVO
         If graphs_TabControl.SelectedTab Is TabPage_PixelStream  Then
             If NoPlot_CheckBox.Checked = False Then
                     If ReadoutDirection = 0 Then
-                        Plot_ArrayData(StartPixel, StopPixel, MuxDataArray)
+                        Plot_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
                         If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then
-                        Plot_Standalone_ArrayData(StartPixel, StopPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
                         End If
                     Else
-                        Plot_ArrayData(StopPixel, StartPixel, MuxDataArray)
+                        Plot_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
                         If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then
-                        Plot_Standalone_ArrayData(StopPixel, StartPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
                         End If
                 End If
             End If
             'grab the single pixel data value, no display conditioning needed
-            YdatPoint = ((MuxDataArray(pixelindex) * GainCoeff(activeboard, pixelindex)) + OffsetCoeff(activeboard, pixelindex) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset
+            YdatPoint = ((ArrayBoardData.MuxDataArray(pixelindex) * GainCoeff(activeboard, pixelindex)) + OffsetCoeff(activeboard, pixelindex) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset
             ' Int rounds toward minus infinity, so this truncates to three decimals. For example,
             ' 1.23456 shows as 1.234 and -1.23456 as -1.235.
             pixel_value_TextBox.Text = Str(Int(YdatPoint * 1000) / 1000)
@@ -95,11 +95,11 @@ Partial Public Class TORLEVO
                         ' Dividing by 257 maps the 16-bit range onto 0-255, since 65535 / 257 =
                         ' 255. For example, a corrected value of 32896 with PBgain 1 and PBoffset
                         ' 0 gives 128. Results outside 0-255 are clamped below.
-                        PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
+                        PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
                     Else 'flip it around if Horizontal Flip is enabled
                         ' With horizontal flip on, sample n is corrected with the coefficients of
                         ' pixel 255 - n, while the sample itself keeps index n.
-                        PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
+                        PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
                     End If
                     If PBpixvalue > 255 Then PBpixvalue = 255
                     If PBpixvalue < 0 Then PBpixvalue = 0
@@ -135,9 +135,9 @@ Partial Public Class TORLEVO
             'bring in the latest column of data - scale to 0-255
             For n = 0 To 255
                 If BoardSettingsArray(2) = 0 Then
-                    PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
+                    PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
                 Else 'flip it around if Horizontal Flip is enabled
-                    PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
+                    PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
                 End If
                 If PBpixvalue > 255 Then PBpixvalue = 255
                 If PBpixvalue < 0 Then PBpixvalue = 0
@@ -151,9 +151,9 @@ Partial Public Class TORLEVO
             If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then
                 If NoPlot_CheckBox.Checked = False Then
                     If ReadoutDirection = 0 Then
-                        Plot_Standalone_ArrayData(StartPixel, StopPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
                     Else
-                        Plot_Standalone_ArrayData(StopPixel, StartPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
                     End If
                 End If
             End If
@@ -164,9 +164,9 @@ Partial Public Class TORLEVO
             If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then
                 If NoPlot_CheckBox.Checked = False Then
                     If ReadoutDirection = 0 Then
-                        Plot_Standalone_ArrayData(StartPixel, StopPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
                     Else
-                        Plot_Standalone_ArrayData(StopPixel, StartPixel, MuxDataArray)
+                        Plot_Standalone_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
                     End If
                 End If
             End If
@@ -176,9 +176,9 @@ Partial Public Class TORLEVO
                 'bring in the latest column of data - scale to 0-255
                 For n = 0 To 255
                     If BoardSettingsArray(2) = 0 Then
-                        PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
+                        PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n) + OffsetCoeff(activeboard, n)) * PBgain + PBoffset) / 257.0)
                     Else 'flip it around if Horizontal Flip is enabled
-                        PBpixvalue = Int(((MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
+                        PBpixvalue = Int(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, 255 - n) + OffsetCoeff(activeboard, 255 - n)) * PBgain + PBoffset) / 257.0)
                     End If
                     If PBpixvalue > 255 Then PBpixvalue = 255
                     If PBpixvalue < 0 Then PBpixvalue = 0
@@ -197,7 +197,7 @@ Partial Public Class TORLEVO
             ' board connections close. Exit Sub leaves the loop in both cases.
             If ProgClosing = True Then 'exit to shutdown
                 If triggerEnabled = 1 Then
-                    comstat = SetExternalTriggerMode(activeboard, 0)
+                    comstat = BoardComs.SetExternalTriggerMode(activeboard, 0)
                     SafeNativeMethods.Sleep(100) 'allow 1 more frame to do get data and unload loop
                     GetDataLoopActiveFlag = 0
                 End If
@@ -253,9 +253,9 @@ Partial Public Class TORLEVO
                 Next n
 
                 'write out the TEC and stability status info during data logging
-                binarywriterstream.Write(TECSetPoint)
-                binarywriterstream.Write(TEC_PowerState)
-                binarywriterstream.Write(TECstatus_Stability)
+                binarywriterstream.Write(ArrayBoardData.TECSetPoint)
+                binarywriterstream.Write(ArrayBoardData.TEC_PowerState)
+                binarywriterstream.Write(ArrayBoardData.TECstatus_Stability)
 
                 'write out the pixel data type that is being saved first (normalized volts or DN)
                 binarywriterstream.Write(PixelDataType2Save)
@@ -297,11 +297,11 @@ Partial Public Class TORLEVO
                 binarywriterstream.Close()
                 ' Timing starts after the header is written, so the first frame timestamps start
                 ' near zero.
-                timnow = Timer 'sample timer to keep track of overall time to grab data
+                timnow = DateAndTime.Timer 'sample timer to keep track of overall time to grab data
             End If
 
             ' Both counters advance on every pass, whether or not a grab is active.
-            counttime = Timer - timnow
+            counttime = DateAndTime.Timer - timnow
             ' A frames grab keeps writing while this count is 0 or more and stops once it reaches
             ' -1.
             framegrabbingcount = framegrabbingcount - 1
@@ -320,7 +320,7 @@ Partial Public Class TORLEVO
                     'first write the time
                     binarywriterstream_append.Write(Int(counttime * 10000) / 10000)
                     If triggerEnabled = 1 Then
-                        binarywriterstream_append.Write(TrigPolarity_Readback)
+                        binarywriterstream_append.Write(ArrayBoardData.TrigPolarity_Readback)
                     Else
                         ' Each frame record holds a time or frame number, then a polarity value,
                         ' then 256 pixel values. The pixel value type depends on
@@ -330,14 +330,14 @@ Partial Public Class TORLEVO
                     'now write out the data - respect the saving format whether it's DN or volts
                     If PixelDataType2Save = 0 Then 'save the data as DN
                         For n = 0 To 255
-                            binarywriterstream_append.Write(MuxDataArray(n))
+                            binarywriterstream_append.Write(ArrayBoardData.MuxDataArray(n))
                         Next n
                     Else
                         For n = 0 To 255
                             ' This uses the same correction as the displayed pixel value.
                             ' Coefficient n is always used here, unlike the flipped pushbroom
                             ' path.
-                            binarywriterstream_append.Write(((MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
+                            binarywriterstream_append.Write(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
                         Next n
                     End If
                     binarywriterstream_append.Close()
@@ -366,18 +366,18 @@ Partial Public Class TORLEVO
                     binarywriterstream_append.Write(frames2grab - framegrabbingcount)
 
                     If triggerEnabled = 1 Then
-                        binarywriterstream_append.Write(TrigPolarity_Readback)
+                        binarywriterstream_append.Write(ArrayBoardData.TrigPolarity_Readback)
                     Else
                         binarywriterstream_append.Write(trigpolarity_dummy)
                     End If
                     'now write out the data - respect the saving format whether it's DN or volts
                     If PixelDataType2Save = 0 Then 'save the data as DN
                         For n = 0 To 255
-                            binarywriterstream_append.Write(MuxDataArray(n))
+                            binarywriterstream_append.Write(ArrayBoardData.MuxDataArray(n))
                         Next n
                     Else
                         For n = 0 To 255
-                            binarywriterstream_append.Write(((MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
+                            binarywriterstream_append.Write(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
                         Next n
                     End If
                     binarywriterstream_append.Close()
@@ -408,18 +408,18 @@ Partial Public Class TORLEVO
                     'first write the time
                     binarywriterstream_append.Write(Int(counttime * 10000) / 10000)
                     If triggerEnabled = 1 Then
-                        binarywriterstream_append.Write(TrigPolarity_Readback)
+                        binarywriterstream_append.Write(ArrayBoardData.TrigPolarity_Readback)
                     Else
                         binarywriterstream_append.Write(trigpolarity_dummy)
                     End If
                     'now write out the data - respect the saving format whether it's DN or volts
                     If PixelDataType2Save = 0 Then 'save the data as DN
                         For n = 0 To 255
-                            binarywriterstream_append.Write(MuxDataArray(n))
+                            binarywriterstream_append.Write(ArrayBoardData.MuxDataArray(n))
                         Next n
                     Else
                         For n = 0 To 255
-                            binarywriterstream_append.Write(((MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
+                            binarywriterstream_append.Write(((ArrayBoardData.MuxDataArray(n) * GainCoeff(activeboard, n)) + OffsetCoeff(activeboard, n) - meanoffset(activeboard)) / ConversionReference * globalgain + globaloffset)
                         Next n
                     End If
                     binarywriterstream_append.Close()
@@ -429,7 +429,7 @@ Partial Public Class TORLEVO
             ' The flag is cleared here so each polling tick causes exactly one TEC update.
             If TEC_Polling_ElapsedTimeHit Then
                 TEC_Polling_ElapsedTimeHit = False
-                If (TECInstalledFlag = 1 And TECstatus_Power = 1) AndAlso TEC_Polling_CheckBox.Checked = True Then
+                If (ArrayBoardData.TECInstalledFlag = 1 And ArrayBoardData.TECstatus_Power = 1) AndAlso TEC_Polling_CheckBox.Checked = True Then
                     UpdateTEC_StatusInfo()
                     TECsamplenumber = TECsamplenumber + 1
 
@@ -441,7 +441,7 @@ Partial Public Class TORLEVO
 
                     ' this bit is to do auto update of TEC polling interval
                     ' depending on whether sufficiently close to setpoint
-                    If TECstatus_Stability = 1 Then 'if the box is OVERALL stable then poll at the slow rate
+                    If ArrayBoardData.TECstatus_Stability = 1 Then 'if the box is OVERALL stable then poll at the slow rate
                         ' Poll intervals are in seconds and the timer takes milliseconds. For
                         ' example, a 5 s poll becomes 5000.
                         TEC_Poll_AutoRateInterval = TEC_SlowPoll
@@ -464,7 +464,7 @@ Partial Public Class TORLEVO
             ' FileMode.Create starts a new TEC log. The header holds the set point temperature,
             ' truncated to two decimals, and the interval in seconds. For example, TECgrabtime =
             ' 1000 ms is written as 1.
-            If TECDatagrabFlag = 1 And TEC_PowerState = 1 Then
+            If TECDatagrabFlag = 1 And ArrayBoardData.TEC_PowerState = 1 Then
                 TECDataLogging.tecloggingstatus_Label.Text = "Logging"
                 TECDatagrabFlag = 0
                 TECgrabactiveFlag = 1
@@ -480,7 +480,7 @@ Partial Public Class TORLEVO
 
             ' This runs on every pass while TEC power is off, stopping TEC logging and unlocking
             ' its controls.
-            If TEC_PowerState = 0 Then 'shutoff TEC grab data if TEC power is off
+            If ArrayBoardData.TEC_PowerState = 0 Then 'shutoff TEC grab data if TEC power is off
                 TEC_Logging_Timer.Enabled = False
                 TECgrabactiveFlag = 0
                 TECDataLogging.TECsetfile_Button.Enabled = True
@@ -492,7 +492,7 @@ Partial Public Class TORLEVO
                 TECDataLogging.tecloggingstatus_Label.Text = "Not Logging"
             End If
 
-            If TECgrabactiveFlag = 1 And TEC_PowerState = 1 Then 'data grabbing is active and constant Elapsed timer see if it is time to write out data
+            If TECgrabactiveFlag = 1 And ArrayBoardData.TEC_PowerState = 1 Then 'data grabbing is active and constant Elapsed timer see if it is time to write out data
 
                 If TEC_Logging_ElapsedTimeHit Then  'this handles the case when assigned time is between TEC_Logging_ElapsedTime and TEC_Logging_ElapsedTime + TEC_Logging_TimeResolution
                     TEC_Logging_ElapsedTimeHit = False
@@ -504,11 +504,11 @@ Partial Public Class TORLEVO
                     binarywriterstream.Write(TimeOfDay) 'Write out the current time
                     ArrayTemperature = Int(ComputeTECSetPointTemp(tecsetpoint_TrackBar.Value, 1) * 100) / 100
                     binarywriterstream.Write(ArrayTemperature) 'write out the nominal array temperature read from the table, no unit conversion required
-                    binarywriterstream.Write(TEC_TMON) 'write out the current tec temperature
-                    binarywriterstream.Write(TEC_ITEC) 'write out the current tec current monitor value
-                    binarywriterstream.Write(TEC_VTEC) 'write out the current tec voltage value
-                    binarywriterstream.Write(TEC_VREF) 'write out the current TEC setpoint
-                    binarywriterstream.Write(TEC_PWRDISS) 'write out the current TEC power dissipation
+                    binarywriterstream.Write(ArrayBoardData.TEC_TMON) 'write out the current tec temperature
+                    binarywriterstream.Write(ArrayBoardData.TEC_ITEC) 'write out the current tec current monitor value
+                    binarywriterstream.Write(ArrayBoardData.TEC_VTEC) 'write out the current tec voltage value
+                    binarywriterstream.Write(ArrayBoardData.TEC_VREF) 'write out the current TEC setpoint
+                    binarywriterstream.Write(ArrayBoardData.TEC_PWRDISS) 'write out the current TEC power dissipation
                     binarywriterstream.Close()
                 End If
             End If
@@ -527,10 +527,10 @@ Partial Public Class TORLEVO
                 PreviousSyncOutput = SyncOutputTrigger_ComboBox.SelectedIndex
 
                 If autocorrect_UseShutterFlag = 1 Then 'we want to turn off external trigger mode and close the shutter
-                    If triggerEnabled = 1 Then comstat = SetExternalTriggerMode(activeboard, 0)
+                    If triggerEnabled = 1 Then comstat = BoardComs.SetExternalTriggerMode(activeboard, 0)
 
                     comstat = 0
-                    comstat = SetOutputTriggerLevel(activeboard, 1, 0) 'close the shutter and assign to trigger mode output
+                    comstat = BoardComs.SetOutputTriggerLevel(activeboard, 1, 0) 'close the shutter and assign to trigger mode output
                     ' autocorrect_shutterlagtime is in milliseconds, and frames read before it
                     ' elapses would still see light.
                     SafeNativeMethods.Sleep(autocorrect_shutterlagtime) 'allow the shutter to come to rest by waiting for slightly longer than nominal close time
@@ -608,8 +608,8 @@ Partial Public Class TORLEVO
                     comstat = 0
                     ' Trigger mode is re-enabled only when triggerEnabled is 1, and that value is
                     ' not changed by this block.
-                    comstat = SetOutputTriggerLevel(activeboard, 0, PreviousSyncOutput) 'open the shutter and restore the previous sync output assignment
-                    If triggerEnabled = 1 Then comstat = SetExternalTriggerMode(activeboard, 1) 'turn ext trigger mode ON since we know it was previously enabled
+                    comstat = BoardComs.SetOutputTriggerLevel(activeboard, 0, PreviousSyncOutput) 'open the shutter and restore the previous sync output assignment
+                    If triggerEnabled = 1 Then comstat = BoardComs.SetExternalTriggerMode(activeboard, 1) 'turn ext trigger mode ON since we know it was previously enabled
                 End If
             End If
         End While
@@ -626,16 +626,16 @@ Partial Public Class TORLEVO
         If NumBoards = 0 Then Exit Sub
         comstat = 0
         If triggerEnabled = 1 Then
-            comstat = GetData_ExtTrigger(activeboard, MuxDataArray, TrigPolarity_Readback)
+            comstat = BoardComs.GetData_ExtTrigger(activeboard, ArrayBoardData.MuxDataArray, ArrayBoardData.TrigPolarity_Readback)
         Else
-            comstat = GetData(activeboard, MuxDataArray)
+            comstat = BoardComs.GetData(activeboard, ArrayBoardData.MuxDataArray)
         End If
         If ReadoutDirection = 0 Then
-            Plot_ArrayData(StartPixel, StopPixel, MuxDataArray)
-            If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(StartPixel, StopPixel, MuxDataArray)
+            Plot_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
+            If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(StartPixel, StopPixel, ArrayBoardData.MuxDataArray)
         Else
-            Plot_ArrayData(StopPixel, StartPixel, MuxDataArray)
-            If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(StopPixel, StartPixel, MuxDataArray)
+            Plot_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
+            If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(StopPixel, StartPixel, ArrayBoardData.MuxDataArray)
         End If
     End Sub
 

@@ -86,7 +86,7 @@ Namespace libusbK
         ' Non-volatile memory.
         Private eeprom(2047) As Byte
         Private stored As Settings
-        Private serial As Integer = 1001, firmware As Integer = 310, revision As Integer = 6, tecInstalled As Integer = 1
+        Private serial As Integer = 1001, firmware As Integer = 310, revision As Integer = 205, tecInstalled As Integer = 1
         Private tecStored As Integer = 13
         ' The cooler: its setpoint code and where its temperature stands, in the same code units.
         Private tecSetpoint As Integer = 13, tecPower As Integer
