@@ -1,0 +1,106 @@
+Imports System.IO
+Imports System.Threading
+Imports ArrayBoardR6_Lib
+Imports MainForm = TORLEVO.TORLEVO
+
+''' <summary>
+''' Starts the TORLEVO main form as the program does (its default instance, on a UI thread of its own
+''' with a message loop) on a simulated board with a fresh memory file. Tests run their steps on that
+''' thread with Run (and Post, for steps that loop until told to stop).
+''' </summary>
+Public Class ProgramFixture
+    Implements IDisposable
+
+    Public ReadOnly StateFile As String = Path.Combine(Path.GetTempPath(), "torlevo_tests_" & Guid.NewGuid().ToString("N") & ".bin")
+    Public ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "torlevo_tests_" & Guid.NewGuid().ToString("N"))).FullName
+    Private ReadOnly uiThread As Thread
+    Private ReadOnly started As New ManualResetEventSlim
+    Public Form As MainForm
+    Public Answerer As DialogAnswerer
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ARRAYBOARD_SIM_FILE", StateFile)
+        Environment.SetEnvironmentVariable("ARRAYBOARD_SIM_BOARDS", "1")
+        uiThread = New Thread(AddressOf UiLoop) With {.IsBackground = True}
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.Start()
+        started.Wait()
+    End Sub
+
+    Private Sub UiLoop()
+        Form = Global.TORLEVO.My.MyProject.Forms.TORLEVO
+        Answerer = New DialogAnswerer(Form)
+        AddHandler Form.Shown, Sub() started.Set()
+        Application.Run(Form)
+    End Sub
+
+    ''' <summary>Runs a step on the UI thread and waits for it; its exception comes back here.</summary>
+    Public Sub Run(action As Action)
+        Dim failure As Exception = Nothing
+        Form.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              action()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub))
+        If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.Message, failure)
+    End Sub
+
+    Public Function Run(Of T)(fn As Func(Of T)) As T
+        Dim result As T
+        Run(Sub() result = fn())
+        Return result
+    End Function
+
+    ''' <summary>Starts a step on the UI thread without waiting (a loop that runs until stopped).</summary>
+    Public Sub Post(action As Action)
+        Form.BeginInvoke(action)
+    End Sub
+
+    ''' <summary>Waits until a condition, read on the UI thread, holds.</summary>
+    Public Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 30)
+        Dim deadline = DateTime.Now.AddSeconds(seconds)
+        While Not Run(condition)
+            If DateTime.Now > deadline Then Throw New TimeoutException("Condition not met in time")
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    Public Function Control(Of T As Control)(name As String, Optional owner As Control = Nothing) As T
+        Return CType(If(owner, Form).Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>A second connection to the simulated board, to read back what the program set.</summary>
+    Public Function ReadBoard(Of T)(fn As Func(Of ArrayBoardR6, T)) As T
+        Dim board As New ArrayBoardR6
+        board.SetErrorDialogState(0)
+        board.Connect_Boards()
+        Try
+            Return fn(board)
+        Finally
+            board.Close_Boards()
+        End Try
+    End Function
+
+    Public Function BoardSettings() As Integer()
+        Return ReadBoard(Function(b)
+                             Dim s(21) As Integer
+                             b.ReadBackSettings(0, s)
+                             Return s
+                         End Function)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Run(Sub() Form.Close())
+        Catch
+        End Try
+        File.Delete(StateFile)
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
