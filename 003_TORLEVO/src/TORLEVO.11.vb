@@ -224,9 +224,9 @@ Partial Public Class TORLEVO
     End Sub
 
     ''' <summary>
-    ''' There is no Handles clause, so this runs only if attached with AddHandler.
+    ''' A click on a point of the pixel chart chooses that pixel.
     ''' </summary>
-    Private Sub GraphArray_PeDataHotSpot(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.DataHotSpotEventArgs)
+    Private Sub GraphArray_PeDataHotSpot(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.DataHotSpotEventArgs) Handles GraphArray.PeDataHotSpot
         'sender holds information about which graph called the event
         Dim mp As Point
 

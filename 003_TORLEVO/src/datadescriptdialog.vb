@@ -1,5 +1,6 @@
 ''' <summary>
-''' Asks for the description that the .abd header carries; OK sets DataDescript, Cancel leaves it.
+''' Asks for the description that the .abd header carries, after fileops has chosen a base file name.
+''' OK sets DataDescript and lets fileops grab; Cancel leaves both as they were.
 ''' </summary>
 Public Class datadescriptdialog
     Inherits System.Windows.Forms.Form
@@ -20,6 +21,7 @@ Public Class datadescriptdialog
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         DataDescript = description_TextBox.Text
+        fileops.grabdata_Button.Enabled = True
         Close()
     End Sub
 

@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers the message boxes and dialogs that a job opens on the test's thread. A WinForms timer, which
 ''' ticks inside the dialog's own modal loop, finds each open dialog and hands it to Answer: by default it
-''' clicks the button whose text is the next of the given answers (or "OK"), and records the message.
+''' clicks the button whose text is the next of the given answers (or "OK"), and records the message. A file
+''' dialog gets the next of Files typed in as its file name (or is cancelled when none is left).
 ''' </summary>
 Public Class DialogAnswerer
     Implements IDisposable
@@ -13,6 +14,7 @@ Public Class DialogAnswerer
     Private ReadOnly answers As Queue(Of String)
     Private ReadOnly owner As Form
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Files As New Queue(Of String)
     ''' <summary>Optional: takes a dialog that is not a message box and answers it; returns True when done.</summary>
     Public Handler As Func(Of Form, Boolean)
 
@@ -31,11 +33,28 @@ Public Class DialogAnswerer
                 Dim wanted = If(answers.Count > 0, answers.Dequeue(), "OK")
                 Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = wanted)
                 If button IsNot Nothing Then button.PerformClick() Else f.Close()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                Dim all = AllControls(f).ToList()
+                If Files.Count > 0 Then
+                    all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Files.Dequeue()
+                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+                Else
+                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
+                End If
             ElseIf Handler IsNot Nothing Then
                 Handler(f)
             End If
         Next
     End Sub
+
+    Private Shared Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each child In AllControls(c)
+                Yield child
+            Next
+        Next
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ticker.Stop()

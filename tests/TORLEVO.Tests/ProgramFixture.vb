@@ -53,18 +53,49 @@ Public Class ProgramFixture
         Return result
     End Function
 
-    ''' <summary>Starts a step on the UI thread without waiting (a loop that runs until stopped).</summary>
+    ''' <summary>Starts a step on the UI thread without waiting (a loop that runs until stopped). It runs from a
+    ''' one-shot timer tick, as a click would, rather than inside the invoke that hands it over.</summary>
     Public Sub Post(action As Action)
-        Form.BeginInvoke(action)
+        Form.BeginInvoke(New MethodInvoker(Sub()
+                                               Dim once As New Windows.Forms.Timer With {.Interval = 1}
+                                               AddHandler once.Tick, Sub()
+                                                                         once.Stop()
+                                                                         once.Dispose()
+                                                                         Try
+                                                                             action()
+                                                                         Catch ex As Exception
+                                                                             posted = ex
+                                                                         End Try
+                                                                     End Sub
+                                               once.Start()
+                                           End Sub))
     End Sub
+
+    Private posted As Exception
 
     ''' <summary>Waits until a condition, read on the UI thread, holds.</summary>
     Public Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 30)
         Dim deadline = DateTime.Now.AddSeconds(seconds)
         While Not Run(condition)
+            If posted IsNot Nothing Then
+                Dim ex = posted
+                posted = Nothing
+                Throw New Exception("In a posted step: " & ex.ToString(), ex)
+            End If
             If DateTime.Now > deadline Then Throw New TimeoutException("Condition not met in time")
             Thread.Sleep(20)
         End While
+    End Sub
+
+    ''' <summary>Clicks a button as a user would: its tab pages are brought to the front first.</summary>
+    Public Sub Click(button As Button)
+        Dim parent = button.Parent
+        While parent IsNot Nothing
+            Dim page = TryCast(parent, TabPage)
+            If page IsNot Nothing Then CType(page.Parent, TabControl).SelectedTab = page
+            parent = parent.Parent
+        End While
+        button.PerformClick()
     End Sub
 
     Public Function Control(Of T As Control)(name As String, Optional owner As Control = Nothing) As T
@@ -97,6 +128,7 @@ Public Class ProgramFixture
         Catch
         End Try
         File.Delete(StateFile)
+        Directory.Delete(Folder, True)
     End Sub
 End Class
 

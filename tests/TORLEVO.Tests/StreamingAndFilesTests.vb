@@ -1,0 +1,234 @@
+Imports System.IO
+Imports TORLEVO
+
+''' <summary>Issue: connection, streaming, data files and images, through the main form's controls.</summary>
+<Collection("Program")>
+Public Class StreamingAndFilesTests
+    Private ReadOnly p As ProgramFixture
+
+    Public Sub New(fixture As ProgramFixture)
+        p = fixture
+    End Sub
+
+    ''' <summary>Streams until the condition holds, then stops.</summary>
+    Private Sub Stream(until As Func(Of Boolean))
+        p.Post(Sub() p.Click(p.Form.dataStart_Button))
+        Try
+            p.WaitUntil(until)
+        Finally
+            p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Click(p.Form.dataStart_Button))
+            p.WaitUntil(Function() p.Form.dataStart_Button.Text = "Start")
+        End Try
+    End Sub
+
+    Private Function BoardFrame() As Integer()
+        Return p.ReadBoard(Function(b)
+                               Dim data(255) As Integer
+                               b.GetData(0, data)
+                               Return data
+                           End Function)
+    End Function
+
+    ''' <summary>The frames of a converted .abd file: the rows after the Frame# heading, 256 values each.</summary>
+    Private Function FrameRows(csv As String) As List(Of Double())
+        Return IO.File.ReadAllLines(csv).SkipWhile(Function(l) Not l.Contains("Frame#")).Skip(1).TakeWhile(Function(l) Not l.StartsWith("***")) _
+            .Select(Function(l) l.Split(","c)).Where(Function(f) f.Length > 3 AndAlso IsNumeric(f(2))).Select(Function(f) f.Skip(3).Take(256).Select(Function(v) Val(v)).ToArray()).ToList()
+    End Function
+
+    <Fact>
+    Public Sub ConnectSelectAndDisconnect()
+        p.ReadBoard(Function(b) b.SetIntegrationTime(0, 321))
+        p.Run(Sub()
+                  p.Click(p.Form.closeboards_Button)
+                  Assert.Empty(p.Form.connectedboards_ListBox.Items)
+                  Assert.Empty(p.Form.querybrd_ListBox.Items)
+                  p.Click(p.Form.connect2boards_Button)
+                  Assert.StartsWith("BoardID 0 = PELRETOR PbS/PbSe Array Board; Serial #: 1001; Firmware #: 310; TEC: Yes", p.Form.connectedboards_ListBox.Items(0).ToString())
+                  Assert.Contains("Serial # = 1001", p.Form.querybrd_ListBox.Items.Cast(Of String))
+                  Assert.Equal(321, p.Form.inttime_TrackBar.Value)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StreamingPlotsEachFrameAndTheChosenPixelsStatistics()
+        p.Run(Sub()
+                  p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_PixelStream
+                  p.Form.pixel_graph_ComboBox.SelectedIndex = 100
+                  p.Form.GraphArray.PeData.Y(0, 100) = -1
+                  p.Form.pixel_mean_TextBox.Text = ""
+              End Sub)
+        Stream(Function() p.Form.pixel_mean_TextBox.Text <> "")
+        Dim expected = BoardFrame()(100) / ConversionReference
+        p.Run(Sub()
+                  Assert.InRange(p.Form.GraphArray.PeData.Y(0, 100), expected - 0.01, expected + 0.01)
+                  Assert.InRange(Val(p.Form.pixel_value_TextBox.Text), expected - 0.01, expected + 0.01)
+                  Assert.InRange(Val(p.Form.pixel_mean_TextBox.Text), expected - 0.01, expected + 0.01)
+                  Assert.InRange(Val(p.Form.pixel_stddev_TextBox.Text), 0.01, 1)
+                  p.Form.NoPlot_CheckBox.Checked = True
+                  p.Form.GraphArray.PeData.Y(0, 100) = -1
+                  p.Form.pixel_value_TextBox.Text = ""
+              End Sub)
+        Stream(Function() p.Form.pixel_value_TextBox.Text <> "")
+        p.Run(Sub()
+                  Assert.Equal(-1.0F, p.Form.GraphArray.PeData.Y(0, 100))
+                  p.Form.NoPlot_CheckBox.Checked = False
+                  p.Click(p.Form.grab_Button)
+                  Assert.InRange(p.Form.GraphArray.PeData.Y(0, 100), expected - 0.01, expected + 0.01)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub YRangeControlsActOnTheChart()
+        p.Run(Sub()
+                  p.Form.Yaxis_max_TrackBar.Value = 100
+                  p.Form.GetType().GetMethod("Yaxis_max_TrackBar_Scroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.Form, {Nothing, EventArgs.Empty})
+                  Assert.NotEqual(4.3, p.Form.GraphArray.PeGrid.Configure.ManualMaxY, 3)
+                  p.Click(p.Form.ResetXY_Button)
+                  Assert.Equal(4.3, p.Form.GraphArray.PeGrid.Configure.ManualMaxY, 3)
+                  Assert.Equal(-0.2, p.Form.GraphArray.PeGrid.Configure.ManualMinY, 3)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StandaloneChartShowsTheSameFrames()
+        p.Run(Sub()
+                  p.Form.StandalonePixelStreamChartToolStripMenuItem.PerformClick()
+                  Assert.True(DisplayPixelStream_.Visible)
+                  DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) = -1
+                  p.Click(p.Form.grab_Button)
+              End Sub)
+        Stream(Function() DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) <> -1)
+        p.Run(Sub()
+                  Assert.Equal(p.Form.GraphArray.PeData.Y(0, 50), DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50), 2)
+                  DisplayPixelStream_.Close()
+                  Assert.False(DisplayPixelStream_.Visible)
+                  Assert.False(p.Form.StandalonePixelStreamChartToolStripMenuItem.Checked)
+              End Sub)
+    End Sub
+
+    Private ReadOnly Property DisplayPixelStream_ As DisplayPixelStream
+        Get
+            Return Global.TORLEVO.My.MyProject.Forms.DisplayPixelStream
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub ClickingAChartPointChoosesThatPixel()
+        p.Run(Sub()
+                  p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_PixelStream
+                  p.Click(p.Form.grab_Button)
+                  Dim chart = p.Form.GraphArray
+                  Dim x = chart.PeData.X(0, 0), lastX = chart.PeData.X(0, 255)
+                  Dim place As New Point(CInt(60 + (chart.PeData.X(0, 77) - x) / (lastX - x) * (chart.ClientSize.Width - 80)), 100)
+                  chart.GetType().GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chart, {New MouseEventArgs(MouseButtons.Left, 1, place.X, place.Y, 0)})
+                  Assert.Equal(77, p.Form.pixel_graph_ComboBox.SelectedIndex)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StreamedFramesGoToAnAbdFileWithHeaderAndCsv()
+        Dim baseName = Path.Combine(p.Folder, "stream")
+        p.ReadBoard(Function(b) b.SetIntegrationTime(0, 2000))
+        p.Run(Sub()
+                  p.Click(p.Form.connect2boards_Button)
+                  p.Form.DisplayDataAcquisitionDialogToolStripMenuItem.PerformClick()
+                  Dim ops = Global.TORLEVO.My.MyProject.Forms.fileops
+                  p.Answerer.Files.Enqueue(baseName & ".abd")
+                  p.Click(ops.setfile_Button)
+                  Dim describe = Global.TORLEVO.My.MyProject.Forms.datadescriptdialog
+                  Assert.True(describe.Visible)
+                  describe.description_TextBox.Text = "bench run"
+                  p.Click(describe.OK_Button)
+                  ops.savebyframes_RadioButton.Checked = True
+                  ops.frames2grab_TextBox.Text = "5"
+                  ops.savedatatype_ComboBox.SelectedIndex = 0
+              End Sub)
+        Dim file = baseName & "001.abd"
+        p.Post(Sub() p.Click(p.Form.dataStart_Button))
+        p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
+        p.Run(Sub() p.Click(Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button))
+        Stream(Function() Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button.Enabled)
+        Dim frame = BoardFrame()
+        p.Run(Sub()
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.readbinaryheader_Button)
+                  Dim header = Global.TORLEVO.My.MyProject.Forms.HeaderInfoForm.headerinfo_TextBox.Text
+                  Assert.Contains("bench run", header)
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.convertdatafile_Button)
+              End Sub)
+        Dim rows = FrameRows(baseName & "001.csv")
+        Assert.Equal(5, rows.Count)
+        Assert.All(rows, Sub(row) Assert.InRange(row(40), (frame(40) - 10) / ConversionReference, (frame(40) + 10) / ConversionReference))
+    End Sub
+
+    <Fact>
+    Public Sub DirectGrabWritesNFramesAndRefusesBadCounts()
+        Dim file = Path.Combine(p.Folder, "direct.abd")
+        p.Run(Sub()
+                  p.Form.numframes2grab_TextBox.Text = "0"
+                  p.Click(p.Form.Directgrab_Button)
+                  Assert.Contains("Less than 1 frames not supported", p.Answerer.Messages.Last())
+                  p.Form.numframes2grab_TextBox.Text = "70000"
+                  p.Click(p.Form.Directgrab_Button)
+                  Assert.Contains("Greater than 65,535 frames not supported", p.Answerer.Messages.Last())
+                  Assert.False(IO.File.Exists(file))
+                  p.Form.numframes2grab_TextBox.Text = "12"
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.Directgrab_Button)
+                  Assert.NotEqual("---------------", p.Form.grabspeed_TextBox.Text)
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.convertdatafile_Button)
+              End Sub)
+        Assert.Equal(12, FrameRows(Path.ChangeExtension(file, ".csv")).Count)
+    End Sub
+
+    <Fact>
+    Public Sub ChartImagesAreSaved()
+        Dim jpg = Path.Combine(p.Folder, "chart.jpg"), png = Path.Combine(p.Folder, "chart.png")
+        p.Run(Sub()
+                  p.Click(p.Form.grab_Button)
+                  p.Answerer.Files.Enqueue(jpg)
+                  p.Click(p.Form.savepixelchart_jpg_Button)
+                  p.Answerer.Files.Enqueue(png)
+                  p.Click(p.Form.savepixelchart_png_Button)
+              End Sub)
+        For Each f In {jpg, png}
+            Using image = Drawing.Image.FromFile(f)
+                Assert.Equal(New Size(800, 600), image.Size)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PushbroomScrollsAndSavesItsImage()
+        Dim file = Path.Combine(p.Folder, "pushbroom.png")
+        p.Run(Sub()
+                  p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_Pushbroom
+                  p.Form.Pushbroom_PictureBox.Image = Nothing
+              End Sub)
+        Stream(Function() p.Form.Pushbroom_PictureBox.Image IsNot Nothing)
+        p.Run(Sub()
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.SavePBImage_Button)
+                  p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_PixelStream
+              End Sub)
+        Using image = Drawing.Image.FromFile(file)
+            Assert.True(image.Width > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SuppressingCommErrorPopupsTogglesTheLibrary()
+        Dim field = p.Form.GetType().GetField("BoardComs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim state = Function() CBool(field.GetValue(p.Form).GetType().GetField("showboardcomerrors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(field.GetValue(p.Form)))
+        p.Run(Sub()
+                  Dim before = p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.Checked
+                  p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.PerformClick()
+                  Assert.NotEqual(before, p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.Checked)
+                  Assert.Equal(Not p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.Checked, state())
+                  p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.PerformClick()
+                  Assert.Equal(before, p.Form.SuppressBoardCommunicationsPopupDialogsToolStripMenuItem.Checked)
+              End Sub)
+    End Sub
+End Class
