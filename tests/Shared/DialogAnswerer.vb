@@ -11,16 +11,18 @@ Public Class DialogAnswerer
     Implements IDisposable
 
     Private WithEvents Ticker As New Timer With {.Interval = 30}
-    Private ReadOnly answers As Queue(Of String)
     Private ReadOnly owner As Form
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Files As New Queue(Of String)
+    Public ReadOnly Answers As New Queue(Of String)
     ''' <summary>Optional: takes a dialog that is not a message box and answers it; returns True when done.</summary>
     Public Handler As Func(Of Form, Boolean)
 
     Public Sub New(Optional owner As Form = Nothing, Optional answers As String() = Nothing)
         Me.owner = owner
-        Me.answers = New Queue(Of String)(If(answers, New String() {}))
+        For Each a In If(answers, New String() {})
+            Me.Answers.Enqueue(a)
+        Next
         Ticker.Start()
     End Sub
 
@@ -30,7 +32,7 @@ Public Class DialogAnswerer
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Messages.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), f.Text))
-                Dim wanted = If(answers.Count > 0, answers.Dequeue(), "OK")
+                Dim wanted = If(Me.Answers.Count > 0, Me.Answers.Dequeue(), "OK")
                 Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = wanted)
                 If button IsNot Nothing Then button.PerformClick() Else f.Close()
             ElseIf f.GetType().Name = "DialogForm" Then

@@ -98,6 +98,12 @@ Public Class ProgramFixture
         button.PerformClick()
     End Sub
 
+    ''' <summary>Moves a trackbar as a user would: its value, then its Scroll event.</summary>
+    Public Sub Scroll(bar As TrackBar, value As Integer)
+        bar.Value = value
+        bar.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {EventArgs.Empty})
+    End Sub
+
     Public Function Control(Of T As Control)(name As String, Optional owner As Control = Nothing) As T
         Return CType(If(owner, Form).Controls.Find(name, True).Single(), T)
     End Function
