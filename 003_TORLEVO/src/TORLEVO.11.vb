@@ -111,6 +111,8 @@ Partial Public Class TORLEVO
                 ' ReadString.
                 IOWriter.Write(CStr(Today))
                 IOWriter.Write(CStr(TimeOfDay))
+                ArrayTemperature = CSng(Int(ComputeTECSetPointTemp(tecsetpoint_TrackBar.Value, 1) * 100) / 100)
+                IOWriter.Write(ArrayTemperature)
                 IOWriter.Write(ArrayBoardData.TEC_TMON)
                 IOWriter.Write(ArrayBoardData.TEC_ITEC)
                 IOWriter.Write(ArrayBoardData.TEC_VTEC)
