@@ -14,6 +14,7 @@ Public Class StreamingAndFilesTests
     Private Sub Stream(until As Func(Of Boolean))
         p.Post(Sub() p.Click(p.Form.dataStart_Button))
         Try
+            p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
             p.WaitUntil(until)
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Click(p.Form.dataStart_Button))
