@@ -275,7 +275,7 @@ Namespace libusbK
         ''' <summary>What pixel p reads before noise, bad pixels and the window, with the given on-plane coefficient.</summary>
         Private Function PixelLevel(p As Integer, coefficient As Integer) As Double
             Dim v = current.Values
-            Dim offset = 2500 * Math.Sin(p * 12.9898) ' fixed pixel-to-pixel offsets
+            Dim offset = 2500 + 2500 * Math.Sin(p * 12.9898) ' fixed pixel-to-pixel offsets, 0 to 5000 counts
             Dim response = 1 + 0.05 * Math.Cos(p * 78.233)
             Dim signal = v(IntTime) * 0.5 * response * (v(DetBias) / 512.0) * 4 / (v(Well) + 1)
             Return 20000 + offset + signal + (v(DacVL) - 512) * 8 - (v(GSkim) - 512) * 6 - v(GlobalSkim) * 10 - coefficient * 40
@@ -306,12 +306,12 @@ Namespace libusbK
             Return block
         End Function
 
-        ''' <summary>Sets each pixel's on-plane coefficient so that the frame comes out flat; with global skim
-        ''' (option 1 or 2) it also moves the global skim so that the flat level lands near 8000 counts.</summary>
+        ''' <summary>Sets each pixel's on-plane coefficient so that the frame comes out flat, with no global skim;
+        ''' with global skim (option 1 or 2) it also moves the global skim so that the flat level lands near 8000 counts.</summary>
         Private Sub Calibrate(globalSkimOption As Integer)
             Thread.Sleep(20)
             Dim v = current.Values
-            If globalSkimOption > 0 Then v(GlobalSkim) = 0
+            v(GlobalSkim) = 0
             Dim lowest = Double.MaxValue
             For p = 0 To 255
                 lowest = Math.Min(lowest, PixelLevel(p, 0))
