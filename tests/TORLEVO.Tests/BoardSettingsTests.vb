@@ -179,11 +179,7 @@ Public Class BoardSettingsTests
                   Assert.Equal(333, p.Form.inttime_TrackBar.Value)
               End Sub)
         Assert.Equal(333, p.BoardSettings()(4))
-        Assert.Equal(skim, p.ReadBoard(Function(b)
-                                           Dim c(255) As Byte
-                                           b.ReadBackDACCoeff(0, c)
-                                           Return c
-                                       End Function))
+        Assert.Equal(skim, p.BoardCoefficients())
     End Sub
 
     <Fact>
@@ -262,11 +258,7 @@ Public Class BoardSettingsTests
                   p.Click(p.Form.debug_coeff_set_Button)
                   p.Click(p.Form.debug_writecoeff_Button)
               End Sub)
-        Dim coefficients = p.ReadBoard(Function(b)
-                                           Dim c(255) As Byte
-                                           b.ReadBackDACCoeff(0, c)
-                                           Return c
-                                       End Function)
+        Dim coefficients = p.BoardCoefficients()
         Assert.Equal(99, CInt(coefficients(12)))
         Assert.Equal(0, CInt(coefficients(11)))
     End Sub

@@ -17,20 +17,8 @@ Public Class CalibrationTests
               End Sub)
     End Sub
 
-    Private Function Coefficients() As Byte()
-        Return p.ReadBoard(Function(b)
-                               Dim c(255) As Byte
-                               b.ReadBackDACCoeff(0, c)
-                               Return c
-                           End Function)
-    End Function
-
     Private Function BoardSpread() As Integer
-        Dim frame = p.ReadBoard(Function(b)
-                                    Dim data(255) As Integer
-                                    b.GetData(0, data)
-                                    Return data
-                                End Function)
+        Dim frame = p.BoardFrame()
         Return frame.Max() - frame.Min()
     End Function
 
@@ -49,7 +37,7 @@ Public Class CalibrationTests
                   p.Click(p.Form.calibratewithoutskim_Button)
                   p.Click(My_.Forms.ROICOffsetCalNOSkim.Cancel_Button)
               End Sub)
-        Assert.All(Coefficients(), Sub(c) Assert.Equal(0, CInt(c)))
+        Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
         p.Run(Sub()
                   p.Click(p.Form.calibratewithoutskim_Button)
                   p.Click(My_.Forms.ROICOffsetCalNOSkim.OK_Button)
@@ -57,7 +45,7 @@ Public Class CalibrationTests
                   Assert.Equal("On Plane Offset Corrected", p.Form.pixeldatatype_Label.Text)
               End Sub)
         Assert.True(BoardSpread() < 100)
-        Assert.True(Coefficients().Max() > 50)
+        Assert.True(p.BoardCoefficients().Max() > 50)
         p.Run(Sub()
                   p.Click(p.Form.calibratewithskim_Button)
                   p.Click(My_.Forms.ROICOffsetCalWITHSkim.OK_Button)
@@ -68,12 +56,12 @@ Public Class CalibrationTests
                   p.Answerer.Answers.Enqueue("No")
                   p.Click(p.Form.clearROICCoeff_Button)
               End Sub)
-        Assert.True(Coefficients().Max() > 50)
+        Assert.True(p.BoardCoefficients().Max() > 50)
         p.Run(Sub()
                   p.Answerer.Answers.Enqueue("Yes")
                   p.Click(p.Form.clearROICCoeff_Button)
               End Sub)
-        Assert.All(Coefficients(), Sub(c) Assert.Equal(0, CInt(c)))
+        Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
     End Sub
 
     <Fact>
@@ -174,14 +162,14 @@ Public Class CalibrationTests
                 If answer = "Cancel" Then
                     p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
                     Assert.Equal(1, autocorrect_calcanceled)
-                    Assert.All(Coefficients(), Sub(c) Assert.Equal(0, CInt(c)))
+                    Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
                 End If
             Next
             p.WaitUntil(Function() p.Form.pixeldatatype_Label.Text = "On Plane Offset Corrected")
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Form.dataStart_Button.PerformClick())
         End Try
-        Assert.True(Coefficients().Max() > 50)
+        Assert.True(p.BoardCoefficients().Max() > 50)
         Assert.Equal("Auto Offset Correct OFF", p.Run(Function() p.Form.autoOffset_Button.Text))
     End Sub
 End Class

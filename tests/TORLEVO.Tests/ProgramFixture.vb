@@ -128,6 +128,31 @@ Public Class ProgramFixture
                          End Function)
     End Function
 
+    Public Function BoardFrame() As Integer()
+        Return ReadBoard(Function(b)
+                             Dim data(255) As Integer
+                             b.GetData(0, data)
+                             Return data
+                         End Function)
+    End Function
+
+    Public Function BoardCoefficients() As Byte()
+        Return ReadBoard(Function(b)
+                             Dim c(255) As Byte
+                             b.ReadBackDACCoeff(0, c)
+                             Return c
+                         End Function)
+    End Function
+
+    ''' <summary>Checks that each file holds an 800 by 600 picture, the size the chart saves.</summary>
+    Public Shared Sub AssertChartImages(ParamArray files As String())
+        For Each f In files
+            Using image = Drawing.Image.FromFile(f)
+                Assert.Equal(New Size(800, 600), image.Size)
+            End Using
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             Run(Sub() Form.Close())

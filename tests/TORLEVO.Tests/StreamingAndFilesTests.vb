@@ -22,14 +22,6 @@ Public Class StreamingAndFilesTests
         End Try
     End Sub
 
-    Private Function BoardFrame() As Integer()
-        Return p.ReadBoard(Function(b)
-                               Dim data(255) As Integer
-                               b.GetData(0, data)
-                               Return data
-                           End Function)
-    End Function
-
     ''' <summary>The frames of a converted .abd file: the rows after the Frame# heading, 256 values each.</summary>
     Private Function FrameRows(csv As String) As List(Of Double())
         Return IO.File.ReadAllLines(csv).SkipWhile(Function(l) Not l.Contains("Frame#")).Skip(1).TakeWhile(Function(l) Not l.StartsWith("***")) _
@@ -59,7 +51,7 @@ Public Class StreamingAndFilesTests
                   p.Form.pixel_mean_TextBox.Text = ""
               End Sub)
         Stream(Function() p.Form.pixel_mean_TextBox.Text <> "")
-        Dim expected = BoardFrame()(100) / ConversionReference
+        Dim expected = p.BoardFrame()(100) / ConversionReference
         p.Run(Sub()
                   Assert.InRange(p.Form.GraphArray.PeData.Y(0, 100), expected - 0.01, expected + 0.01)
                   Assert.InRange(Val(p.Form.pixel_value_TextBox.Text), expected - 0.01, expected + 0.01)
@@ -149,7 +141,7 @@ Public Class StreamingAndFilesTests
         p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
         p.Run(Sub() p.Click(Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button))
         Stream(Function() Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button.Enabled)
-        Dim frame = BoardFrame()
+        Dim frame = p.BoardFrame()
         p.Run(Sub()
                   p.Answerer.Files.Enqueue(file)
                   p.Click(p.Form.readbinaryheader_Button)
@@ -194,11 +186,7 @@ Public Class StreamingAndFilesTests
                   p.Answerer.Files.Enqueue(png)
                   p.Click(p.Form.savepixelchart_png_Button)
               End Sub)
-        For Each f In {jpg, png}
-            Using image = Drawing.Image.FromFile(f)
-                Assert.Equal(New Size(800, 600), image.Size)
-            End Using
-        Next
+        ProgramFixture.AssertChartImages(jpg, png)
     End Sub
 
     <Fact>

@@ -120,10 +120,6 @@ Public Class TecTests
                   p.Answerer.Files.Enqueue(png)
                   p.Click(p.Form.savetecchart_png_Button)
               End Sub)
-        For Each f In {jpg, png}
-            Using image = Drawing.Image.FromFile(f)
-                Assert.Equal(New Size(800, 600), image.Size)
-            End Using
-        Next
+        ProgramFixture.AssertChartImages(jpg, png)
     End Sub
 End Class
