@@ -3,8 +3,8 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Answers the message boxes and dialogs that a job opens on the test's thread. A WinForms timer, which
-''' ticks inside the dialog's own modal loop, finds each open dialog and hands it to Answer: by default it
-''' clicks the button whose text is the next of the given answers (or "OK"), and records the message. A file
+''' ticks inside the dialog's own modal loop, finds each open dialog: for a message box it
+''' clicks the button whose text is the next of Answers (or "OK"), and records the message. A file
 ''' dialog gets the next of Files typed in as its file name (or is cancelled when none is left).
 ''' </summary>
 Public Class DialogAnswerer
@@ -15,14 +15,9 @@ Public Class DialogAnswerer
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Files As New Queue(Of String)
     Public ReadOnly Answers As New Queue(Of String)
-    ''' <summary>Optional: takes a dialog that is not a message box and answers it; returns True when done.</summary>
-    Public Handler As Func(Of Form, Boolean)
 
-    Public Sub New(Optional owner As Form = Nothing, Optional answers As String() = Nothing)
+    Public Sub New(Optional owner As Form = Nothing)
         Me.owner = owner
-        For Each a In If(answers, New String() {})
-            Me.Answers.Enqueue(a)
-        Next
         Ticker.Start()
     End Sub
 
@@ -43,8 +38,6 @@ Public Class DialogAnswerer
                 Else
                     all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
                 End If
-            ElseIf Handler IsNot Nothing Then
-                Handler(f)
             End If
         Next
     End Sub
