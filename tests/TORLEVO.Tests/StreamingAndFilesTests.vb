@@ -10,11 +10,12 @@ Public Class StreamingAndFilesTests
         p = fixture
     End Sub
 
-    ''' <summary>Streams until the condition holds, then stops.</summary>
-    Private Sub Stream(until As Func(Of Boolean))
+    ''' <summary>Starts streaming once, runs the step given (if any) once it runs, streams until the condition holds, then stops.</summary>
+    Private Sub Stream(until As Func(Of Boolean), Optional whileStreaming As Action = Nothing)
         p.Post(Sub() p.Click(p.Form.dataStart_Button))
         Try
             p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
+            If whileStreaming IsNot Nothing Then p.Run(whileStreaming)
             p.WaitUntil(until)
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Click(p.Form.dataStart_Button))
@@ -137,10 +138,8 @@ Public Class StreamingAndFilesTests
                   ops.savedatatype_ComboBox.SelectedIndex = 0
               End Sub)
         Dim file = baseName & "001.abd"
-        p.Post(Sub() p.Click(p.Form.dataStart_Button))
-        p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
-        p.Run(Sub() p.Click(Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button))
-        Stream(Function() Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button.Enabled)
+        Stream(Function() Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button.Enabled,
+               Sub() p.Click(Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button))
         Dim frame = p.BoardFrame()
         p.Run(Sub()
                   p.Answerer.Files.Enqueue(file)
