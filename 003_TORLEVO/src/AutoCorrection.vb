@@ -139,4 +139,25 @@ Public Class AutoCorrection
         End If
     End Sub             'Toggle for Gain correction factors
 
+    Private Sub CorrectionType_RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles auto_onplaneOnly_RadioButton.CheckedChanged, auto_offplaneOnly_RadioButton.CheckedChanged, auto_onAndoffplane_RadioButton.CheckedChanged
+        If auto_onplaneOnly_RadioButton.Checked Then autocorrect_CorrectionType = 0
+        If auto_offplaneOnly_RadioButton.Checked Then autocorrect_CorrectionType = 1
+        If auto_onAndoffplane_RadioButton.Checked Then autocorrect_CorrectionType = 2
+    End Sub
+
+    Private Sub shutterlag_ComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles shutterlag_ComboBox.SelectedIndexChanged
+        autocorrect_shutterlagtime = shutterlag_ComboBox.SelectedIndex
+    End Sub
+
+    ''' <summary>
+    ''' Closing only hides the dialog, so the choices it holds (restore gains among them) last for
+    ''' the next correction and the next showing.
+    ''' </summary>
+    Private Sub AutoCorrection_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
+    End Sub
+
 End Class

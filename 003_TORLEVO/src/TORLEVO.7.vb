@@ -519,6 +519,7 @@ Partial Public Class TORLEVO
                 ' The request is cleared before the slow work below, because the DoEvents calls
                 ' during the prompt can let the request be raised again.
                 autocorrect_PerformCorrection = 0 'set flag low for next run asap
+                autocorrect_calcanceled = 0 'a cancel skips only the correction it was given for
 
                 'here let's try disabling the external trigger mode to keep background noise
                 Dim PreviousSyncOutput As Integer
@@ -556,14 +557,14 @@ Partial Public Class TORLEVO
                 'after prompt is cleared proceed to autocorrection
                 If autocorrect_calcanceled <> 1 Then
                     ' Boards with firmwarenumb above 900 always use the plain post offset
-                    ' correction, whatever the AutoCorrection radio buttons say. The same
+                    ' correction, whatever autocorrect_CorrectionType says. The same
                     ' threshold picks the detector label in the file header.
                     If firmwarenumb > 900 Then
                         Call PerformDaPostOffsetCorrection()
                     Else
-                        If AutoCorrection.auto_onplaneOnly_RadioButton.Checked = True Then
+                        If autocorrect_CorrectionType = 0 Then
                             Call CalibrateWithOutSkim()
-                        ElseIf AutoCorrection.auto_offplaneOnly_RadioButton.Checked = True Then
+                        ElseIf autocorrect_CorrectionType = 1 Then
                             ' Gain coefficients are saved and put back around the gain-restored
                             ' correction, so only the offsets it computes are kept.
                             If AutoCorrection.restoreGainCoeff_CheckBox.Checked = True Then
@@ -580,7 +581,7 @@ Partial Public Class TORLEVO
                                 Call PerformDaPostOffsetCorrection()
                                 pixeldatatype_Label.Text = "Post Offset Corrected"
                             End If
-                        ElseIf AutoCorrection.auto_onAndoffplane_RadioButton.Checked = True Then
+                        ElseIf autocorrect_CorrectionType = 2 Then
                             If AutoCorrection.restoreGainCoeff_CheckBox.Checked = True Then
 
                                 For n = 0 To 255

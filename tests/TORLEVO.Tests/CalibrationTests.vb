@@ -139,14 +139,20 @@ Public Class CalibrationTests
     End Sub
 
     <Fact>
-    Public Sub AutomaticOffsetCorrectionRunsWhileStreamingAndCanBeCancelled()
+    Public Sub AutomaticOffsetCorrectionKeepsItsSetupAfterTheDialogClosesAndSkipsOnlyTheCancelledRun()
+        Dim tick = Sub() p.Run(Sub() p.Form.Autocorrect_Timer.GetType().GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.Form.Autocorrect_Timer, {EventArgs.Empty}))
         p.Run(Sub()
+                  p.Form.pixeldatatype_Label.Text = "Raw"
                   p.Click(p.Form.autocorrect_Button)
                   Dim setup = My_.Forms.AutoCorrection
+                  setup.outputtriggercontrol_CheckBox.Checked = True
+                  setup.shutterlag_ComboBox.SelectedIndex = 300
                   setup.outputtriggercontrol_CheckBox.Checked = False
                   setup.coldrefprompt_CheckBox.Checked = True
                   setup.auto_onplaneOnly_RadioButton.Checked = True
                   setup.auto_sec_ComboBox.SelectedIndex = 30
+                  setup.Close()
+                  Assert.Equal(300, autocorrect_shutterlagtime)
                   Assert.Equal(30, autocorrect_seconds)
                   Assert.Equal(autocorrect_Interval, p.Form.Autocorrect_Timer.Interval)
                   p.Click(p.Form.autoOffset_Button)
@@ -154,17 +160,22 @@ Public Class CalibrationTests
               End Sub)
         p.Post(Sub() p.Form.dataStart_Button.PerformClick())
         Try
-            For Each answer In {"Cancel", "OK"}
-                p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
-                p.Run(Sub() p.Form.Autocorrect_Timer.GetType().GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.Form.Autocorrect_Timer, {EventArgs.Empty}))
-                p.WaitUntil(Function() My_.Forms.AutoCalRefPrompt.Visible)
-                p.Run(Sub() p.Click(If(answer = "OK", My_.Forms.AutoCalRefPrompt.OK_Button, My_.Forms.AutoCalRefPrompt.Cancel_Button)))
-                If answer = "Cancel" Then
-                    p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
-                    Assert.Equal(1, autocorrect_calcanceled)
-                    Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
-                End If
-            Next
+            p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
+            tick()
+            p.WaitUntil(Function() My_.Forms.AutoCalRefPrompt.Visible)
+            p.Run(Sub() p.Click(My_.Forms.AutoCalRefPrompt.Cancel_Button))
+            p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
+            Assert.Equal(1, autocorrect_calcanceled)
+            Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
+            p.Run(Sub()
+                      p.Click(p.Form.autocorrect_Button)
+                      Dim setup = My_.Forms.AutoCorrection
+                      Assert.True(setup.auto_onplaneOnly_RadioButton.Checked)
+                      Assert.True(setup.restoreGainCoeff_CheckBox.Checked)
+                      setup.coldrefprompt_CheckBox.Checked = False
+                      setup.Close()
+                  End Sub)
+            tick()
             p.WaitUntil(Function() p.Form.pixeldatatype_Label.Text = "On Plane Offset Corrected")
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Form.dataStart_Button.PerformClick())
