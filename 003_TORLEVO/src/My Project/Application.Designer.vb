@@ -15,6 +15,14 @@ Namespace My
             Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
         End Sub
 
+        ''' <summary>Read by the start (Main) before any form is made. Mono clips the text of auto-sized
+        ''' 3D-border labels without compatible text rendering, so it is on.</summary>
+        Protected Shared Shadows ReadOnly Property UseCompatibleTextRendering As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.TORLEVO.TORLEVO
