@@ -494,9 +494,10 @@ Partial Public Class TORLEVO
                 DetBias_TrackBar.Value = Globals.BoardSettingsArray(8)
                 Update_DetBias()
 
+                tempval = Globals.BoardSettingsArray(10)     ' setting the polarity rewrites index 10 with the current edge mode
                 triggerpolarity_ComboBox.SelectedIndex = Globals.BoardSettingsArray(9)
 
-                triggeredgemode_ComboBox.SelectedIndex = Globals.BoardSettingsArray(10)
+                triggeredgemode_ComboBox.SelectedIndex = tempval
                 triggerdelay_TrackBar.Value = Globals.BoardSettingsArray(11)
 
                 triggerdelaymode_ComboBox.SelectedIndex = Globals.BoardSettingsArray(12)
@@ -534,8 +535,8 @@ Partial Public Class TORLEVO
                             j = j + 1
                         End If
                     Next
-                    SendBadPixel2ROIC()     ' most scroll based InitCommands are called on load
                 End If
+                SendBadPixel2ROIC()     ' most scroll based InitCommands are called on load
 
                 Globals.ConversionReference = Globals.BoardSettingsArray(15)
 

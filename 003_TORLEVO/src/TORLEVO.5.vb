@@ -396,6 +396,7 @@ Partial Public Class TORLEVO
 
                 Exit Select
         End Select
+        BoardSettingsArray(3) = chargewell_ComboBox.SelectedIndex
 
         If NumBoards = 0 Then Exit Sub
 

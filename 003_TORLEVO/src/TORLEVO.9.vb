@@ -226,7 +226,12 @@ Partial Public Class TORLEVO
             End If
             HeaderInfoForm.headerinfo_TextBox.AppendText(Environment.NewLine)
             HeaderInfoForm.headerinfo_TextBox.AppendText("TRIGGER EDGE MODE:                " + tempstring)
-            tempstring = Str(br.ReadInt32()) 'exttrigger delay slider value
+            intslider = br.ReadInt32() 'exttrigger delay slider value
+            If (intslider = 0) Then
+                tempstring = Str(0.00000102)
+            Else
+                tempstring = Str(triggerdelayMin + (intslider - 1) * triggerdelayInc)
+            End If
             HeaderInfoForm.headerinfo_TextBox.AppendText(Environment.NewLine)
             HeaderInfoForm.headerinfo_TextBox.AppendText("TRIGGER DELAY TIME (sec):        " + tempstring)
             intslider = br.ReadInt32() 'exttrigger delay state

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Asks for the description that the .abd header carries, after fileops has chosen a base file name.
-''' OK sets DataDescript and lets fileops grab; Cancel leaves both as they were.
+''' OK sets DataDescript and lets fileops grab; Cancel leaves the description empty and the grab as it was.
 ''' </summary>
 Public Class datadescriptdialog
     Inherits System.Windows.Forms.Form
@@ -26,6 +26,7 @@ Public Class datadescriptdialog
     End Sub
 
     Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        DataDescript = ""
         Close()
     End Sub
 End Class

@@ -168,18 +168,29 @@ Public Class BoardSettingsTests
         p.ReadBoard(Function(b) b.WriteDACCoeff(0, skim) + b.UpdateDACCoeff(0))
         p.Run(Sub()
                   p.Scroll(p.Form.inttime_TrackBar, 333)
+                  p.Click(p.Form.ClearBadPixelMap_Button)
+                  p.Form.triggerpolarity_ComboBox.SelectedIndex = 0
+                  p.Form.triggeredgemode_ComboBox.SelectedIndex = 1
                   p.Answerer.Files.Enqueue(file)
                   p.Click(p.Form.Settings_Save2HD_Button)
                   p.Scroll(p.Form.inttime_TrackBar, 66)
+                  p.Form.triggerpolarity_ComboBox.SelectedIndex = 1
+                  p.Form.triggeredgemode_ComboBox.SelectedIndex = 0
+                  p.Form.pixelnumber_ComboBox.SelectedIndex = 7
+                  p.Click(p.Form.badpixel_set_Button)
+                  p.Click(p.Form.SendBoardBadPixelMap_Button)
               End Sub)
         p.ReadBoard(Function(b) b.ZeroDACCoeff(0))
         p.Run(Sub()
                   p.Answerer.Files.Enqueue(file)
                   p.Click(p.Form.Settings_RestoreFromHD_Button)
                   Assert.Equal(333, p.Form.inttime_TrackBar.Value)
+                  Assert.Equal({0, 1}, {p.Form.triggerpolarity_ComboBox.SelectedIndex, p.Form.triggeredgemode_ComboBox.SelectedIndex})
               End Sub)
-        Assert.Equal(333, p.BoardSettings()(4))
+        Dim s = p.BoardSettings()
+        Assert.Equal({333, 0, 1, 0}, {s(4), s(9), s(10), s(14)})
         Assert.Equal(skim, p.BoardCoefficients())
+        p.Run(Sub() p.Form.triggeredgemode_ComboBox.SelectedIndex = 0)
     End Sub
 
     <Fact>

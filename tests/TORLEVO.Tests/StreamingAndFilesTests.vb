@@ -122,36 +122,64 @@ Public Class StreamingAndFilesTests
     <Fact>
     Public Sub StreamedFramesGoToAnAbdFileWithHeaderAndCsv()
         Dim baseName = Path.Combine(p.Folder, "stream")
+        Dim ops = Function() Global.TORLEVO.My.MyProject.Forms.fileops
+        Dim describe = Function() Global.TORLEVO.My.MyProject.Forms.datadescriptdialog
+        Dim setup = Sub(name As String)
+                        p.Answerer.Files.Enqueue(Path.Combine(p.Folder, name & ".abd"))
+                        p.Click(ops().setfile_Button)
+                        Assert.True(describe().Visible)
+                    End Sub
+        Dim grab = Sub(frames As String)
+                       ops().savebyframes_RadioButton.Checked = True
+                       ops().frames2grab_TextBox.Text = frames
+                       ops().savedatatype_ComboBox.SelectedIndex = 0
+                   End Sub
+        ' The header display's value for a label, as the text after it.
+        Dim header = Function(abd As String, label As String)
+                         p.Answerer.Files.Enqueue(abd)
+                         p.Click(p.Form.readbinaryheader_Button)
+                         Return Global.TORLEVO.My.MyProject.Forms.HeaderInfoForm.headerinfo_TextBox.Lines.First(Function(l) l.StartsWith(label)).Substring(label.Length).Trim()
+                     End Function
         p.ReadBoard(Function(b) b.SetIntegrationTime(0, 2000))
         p.Run(Sub()
                   p.Click(p.Form.connect2boards_Button)
+                  p.Form.chargewell_ComboBox.SelectedIndex = 0
+                  p.Click(p.Form.trigdelay_100us_Button)
                   p.Form.DisplayDataAcquisitionDialogToolStripMenuItem.PerformClick()
-                  Dim ops = Global.TORLEVO.My.MyProject.Forms.fileops
-                  p.Answerer.Files.Enqueue(baseName & ".abd")
-                  p.Click(ops.setfile_Button)
-                  Dim describe = Global.TORLEVO.My.MyProject.Forms.datadescriptdialog
-                  Assert.True(describe.Visible)
-                  describe.description_TextBox.Text = "bench run"
-                  p.Click(describe.OK_Button)
-                  ops.savebyframes_RadioButton.Checked = True
-                  ops.frames2grab_TextBox.Text = "5"
-                  ops.savedatatype_ComboBox.SelectedIndex = 0
+                  setup("stream")
+                  describe().description_TextBox.Text = "bench run"
+                  p.Click(describe().OK_Button)
+                  grab("5")
               End Sub)
         Dim file = baseName & "001.abd"
-        Stream(Function() Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button.Enabled,
-               Sub() p.Click(Global.TORLEVO.My.MyProject.Forms.fileops.grabdata_Button))
+        Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
         Dim frame = p.BoardFrame()
         p.Run(Sub()
-                  p.Answerer.Files.Enqueue(file)
-                  p.Click(p.Form.readbinaryheader_Button)
-                  Dim header = Global.TORLEVO.My.MyProject.Forms.HeaderInfoForm.headerinfo_TextBox.Text
-                  Assert.Contains("bench run", header)
+                  Assert.Equal("bench run", header(file, "DESCRIPTION:"))
+                  Assert.Equal(1, Val(header(file, "CHARGE WELL SIZE (pF):")))
+                  Assert.InRange(Val(header(file, "TRIGGER DELAY TIME (sec):")), 0.00010005, 0.00010007)
                   p.Answerer.Files.Enqueue(file)
                   p.Click(p.Form.convertdatafile_Button)
               End Sub)
+        Assert.Contains("ChargeWell Size (pF):, 1", IO.File.ReadAllLines(baseName & "001.csv"))
         Dim rows = FrameRows(baseName & "001.csv")
         Assert.Equal(5, rows.Count)
         Assert.All(rows, Sub(row) Assert.InRange(row(40), (frame(40) - 10) / ConversionReference, (frame(40) + 10) / ConversionReference))
+        ' A cancelled description leaves it empty, and GRAB on the reopened dialog writes that.
+        p.Run(Sub()
+                  setup("blank")
+                  p.Click(describe().Cancel_Button)
+                  ops().Close()
+                  p.Form.DisplayDataAcquisitionDialogToolStripMenuItem.PerformClick()
+                  Assert.True(ops().grabdata_Button.Enabled)
+                  grab("2")
+              End Sub)
+        Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
+        p.Run(Sub()
+                  Assert.Equal("", header(Path.Combine(p.Folder, "blank001.abd"), "DESCRIPTION:"))
+                  p.Form.chargewell_ComboBox.SelectedIndex = 7
+                  ops().Close()
+              End Sub)
     End Sub
 
     <Fact>
