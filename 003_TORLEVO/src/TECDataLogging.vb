@@ -151,6 +151,7 @@ Public Class TECDataLogging
     Private Sub TECCanceldata_Button_Click(sender As Object, e As EventArgs) Handles TECCanceldata_Button.Click
 
         TORLEVO.TEC_Logging_Timer.Enabled = False
+        TECDatagrabFlag = 0
         TECgrabactiveFlag = 0
         tecloggingstatus_Label.Text = "Not Logging"
         TECCanceldata_Button.Enabled = False

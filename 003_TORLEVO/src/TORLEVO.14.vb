@@ -36,10 +36,16 @@ Partial Public Class TORLEVO
         Graphinit()
         StandalonePixelGraphInit()
 
-        ' The spectral end labels are shown only in spectrometer mode.
+        ' The spectral end labels and the pixel list's wavelengths are shown only in spectrometer mode.
         If SpectrometerModeToolStripMenuItem.Checked = True Then
             PBTop_label.Text = Str(Spectral(0)) + " nm"
             PBBot_label.Text = Str(Spectral(255)) + " nm"
+            Dim chosenpixel As Integer = pixel_graph_ComboBox.SelectedIndex
+            pixel_graph_ComboBox.Items.Clear()
+            For i = 0 To 255
+                pixel_graph_ComboBox.Items.Insert(i, Str(Spectral(i)))
+            Next i
+            pixel_graph_ComboBox.SelectedIndex = chosenpixel
         End If
 
     End Sub

@@ -81,10 +81,6 @@ Partial Public Class TORLEVO
         debug_coeff_ComboBox.Visible = flag
         debug_coeff_set_Button.Visible = flag
         debug_writecoeff_Button.Visible = flag
-        For i = 0 To 255
-            debug_pixel_ComboBox.Items.Add(i)
-            debug_coeff_ComboBox.Items.Add(i)
-        Next
 
         'display detector burnin window
         DisplayDetectorBurnInDialogToolStripMenuItem.Available = burnin_flag

@@ -23,12 +23,15 @@ Public Class AnalysisTests
         p.Run(Sub()
                   p.Form.SpectrometerModeToolStripMenuItem.PerformClick()
                   Assert.Equal("Wavelength (nm)", p.Form.pixel_Label.Text)
+                  p.Form.pixel_graph_ComboBox.SelectedIndex = 128
                   p.Form.SetSpectrometerWavelengthRangeToolStripMenuItem.PerformClick()
                   Dim range = My_.Forms.SpectralWavelengths
                   range.min_NumericUpDown.Value = 1000
                   range.max_NumericUpDown.Value = 3550
                   range.OK_Button.PerformClick()
                   Assert.Equal(" 1000 nm", p.Form.PBTop_label.Text)
+                  Assert.Equal({" 1000", " 3550"}, {p.Form.pixel_graph_ComboBox.Items(0), p.Form.pixel_graph_ComboBox.Items(255)})
+                  Assert.Equal(128, p.Form.pixel_graph_ComboBox.SelectedIndex)
               End Sub)
         Assert.Equal(1, CInt(UserEeprom(2006, 1)(0)))
         Assert.Equal({CByte(13), CByte(222), CByte(3), CByte(232)}, UserEeprom(2002, 4))

@@ -263,6 +263,7 @@ Public Class BoardSettingsTests
                   For Each tool As Control In {p.Form.debug_readcoeff_Button, p.Form.debug_coeff_set_Button, p.Form.debug_writecoeff_Button, p.Form.debug_pixel_ComboBox, p.Form.debug_coeff_ComboBox}
                       tool.Visible = True ' as the /debug start shows them
                   Next
+                  Assert.Equal({256, 256}, {p.Form.debug_pixel_ComboBox.Items.Count, p.Form.debug_coeff_ComboBox.Items.Count})
                   p.Click(p.Form.debug_readcoeff_Button)
                   p.Form.debug_pixel_ComboBox.SelectedIndex = 12
                   p.Form.debug_coeff_ComboBox.SelectedIndex = 99

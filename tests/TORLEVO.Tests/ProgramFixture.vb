@@ -87,6 +87,19 @@ Public Class ProgramFixture
         End While
     End Sub
 
+    ''' <summary>Starts streaming once, runs the step given (if any) once it runs, streams until the condition holds, then stops.</summary>
+    Public Sub Stream(until As Func(Of Boolean), Optional whileStreaming As Action = Nothing)
+        Post(Sub() Click(Form.dataStart_Button))
+        Try
+            WaitUntil(Function() GetDataLoopActiveFlag = 1)
+            If whileStreaming IsNot Nothing Then Run(whileStreaming)
+            WaitUntil(until)
+        Finally
+            Run(Sub() If GetDataLoopActiveFlag = 1 Then Click(Form.dataStart_Button))
+            WaitUntil(Function() Form.dataStart_Button.Text = "Start")
+        End Try
+    End Sub
+
     ''' <summary>Clicks a button as a user would: its tab pages are brought to the front first.</summary>
     Public Sub Click(button As Button)
         Dim parent = button.Parent

@@ -10,19 +10,6 @@ Public Class StreamingAndFilesTests
         p = fixture
     End Sub
 
-    ''' <summary>Starts streaming once, runs the step given (if any) once it runs, streams until the condition holds, then stops.</summary>
-    Private Sub Stream(until As Func(Of Boolean), Optional whileStreaming As Action = Nothing)
-        p.Post(Sub() p.Click(p.Form.dataStart_Button))
-        Try
-            p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
-            If whileStreaming IsNot Nothing Then p.Run(whileStreaming)
-            p.WaitUntil(until)
-        Finally
-            p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Click(p.Form.dataStart_Button))
-            p.WaitUntil(Function() p.Form.dataStart_Button.Text = "Start")
-        End Try
-    End Sub
-
     ''' <summary>The frames of a converted .abd file: the rows after the Frame# heading, 256 values each.</summary>
     Private Function FrameRows(csv As String) As List(Of Double())
         Return IO.File.ReadAllLines(csv).SkipWhile(Function(l) Not l.Contains("Frame#")).Skip(1).TakeWhile(Function(l) Not l.StartsWith("***")) _
@@ -51,7 +38,7 @@ Public Class StreamingAndFilesTests
                   p.Form.GraphArray.PeData.Y(0, 100) = -1
                   p.Form.pixel_mean_TextBox.Text = ""
               End Sub)
-        Stream(Function() p.Form.pixel_mean_TextBox.Text <> "")
+        p.Stream(Function() p.Form.pixel_mean_TextBox.Text <> "")
         Dim expected = p.BoardFrame()(100) / ConversionReference
         p.Run(Sub()
                   Assert.InRange(p.Form.GraphArray.PeData.Y(0, 100), expected - 0.01, expected + 0.01)
@@ -62,7 +49,7 @@ Public Class StreamingAndFilesTests
                   p.Form.GraphArray.PeData.Y(0, 100) = -1
                   p.Form.pixel_value_TextBox.Text = ""
               End Sub)
-        Stream(Function() p.Form.pixel_value_TextBox.Text <> "")
+        p.Stream(Function() p.Form.pixel_value_TextBox.Text <> "")
         p.Run(Sub()
                   Assert.Equal(-1.0F, p.Form.GraphArray.PeData.Y(0, 100))
                   p.Form.NoPlot_CheckBox.Checked = False
@@ -91,7 +78,7 @@ Public Class StreamingAndFilesTests
                   DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) = -1
                   p.Click(p.Form.grab_Button)
               End Sub)
-        Stream(Function() DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) <> -1)
+        p.Stream(Function() DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) <> -1)
         p.Run(Sub()
                   Assert.Equal(p.Form.GraphArray.PeData.Y(0, 50), DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50), 2)
                   DisplayPixelStream_.Close()
@@ -152,7 +139,7 @@ Public Class StreamingAndFilesTests
                   grab("5")
               End Sub)
         Dim file = baseName & "001.abd"
-        Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
+        p.Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
         Dim frame = p.BoardFrame()
         p.Run(Sub()
                   Assert.Equal("bench run", header(file, "DESCRIPTION:"))
@@ -174,7 +161,7 @@ Public Class StreamingAndFilesTests
                   Assert.True(ops().grabdata_Button.Enabled)
                   grab("2")
               End Sub)
-        Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
+        p.Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
         p.Run(Sub()
                   Assert.Equal("", header(Path.Combine(p.Folder, "blank001.abd"), "DESCRIPTION:"))
                   p.Form.chargewell_ComboBox.SelectedIndex = 7
@@ -223,7 +210,7 @@ Public Class StreamingAndFilesTests
                   p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_Pushbroom
                   p.Form.Pushbroom_PictureBox.Image = Nothing
               End Sub)
-        Stream(Function() p.Form.Pushbroom_PictureBox.Image IsNot Nothing)
+        p.Stream(Function() p.Form.Pushbroom_PictureBox.Image IsNot Nothing)
         p.Run(Sub()
                   p.Answerer.Files.Enqueue(file)
                   p.Click(p.Form.SavePBImage_Button)

@@ -109,6 +109,24 @@ Public Class TecTests
             Assert.Equal(Val(row(3)) + Val(row(5)) / 1000, Val(row(4)), 3)
             Assert.InRange(Val(row(8)), 2.4, 2.6)
         Next
+        ' A GRAB cancelled before its first record leaves no request behind, so streaming starts no log.
+        Power(True)
+        p.Run(Sub()
+                  Dim logging = Global.TORLEVO.My.MyProject.Forms.TECDataLogging
+                  logging.TECdatainterval_ComboBox.SelectedIndex = 5
+                  p.Click(logging.TECgrabdata_Button)
+                  p.Click(logging.TECCanceldata_Button)
+                  p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_PixelStream
+              End Sub)
+        Dim passes = 0
+        p.Stream(Function()
+                     If p.Form.pixel_value_TextBox.Text <> "" Then passes += 1
+                     p.Form.pixel_value_TextBox.Text = ""
+                     Return passes >= 2
+                 End Function)
+        Assert.Equal("Not Logging", p.Run(Function() Global.TORLEVO.My.MyProject.Forms.TECDataLogging.tecloggingstatus_Label.Text))
+        Assert.False(IO.File.Exists(baseName & "002.tec"))
+        Power(False)
     End Sub
 
     <Fact>
