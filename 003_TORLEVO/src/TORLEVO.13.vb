@@ -780,12 +780,7 @@ Partial Public Class TORLEVO
         PBBot_label.Text = Str(Spectral(255)) & " nm"
 
         'Populate the ComboBox with the wavelengths of each pixel here
-        pixel_graph_ComboBox.Items.Clear()                      'clear the multiplot array item selector combobox
-        For i = 0 To 255
-            ' Item index equals pixel number. The text shows that pixel's wavelength.
-            pixel_graph_ComboBox.Items.Insert(i, Str(Spectral(i)))     'put in the correct grating spectral data for the grating type on the board
-        Next i
-        pixel_graph_ComboBox.SelectedIndex = 0
+        ListPixelWavelengths(0)
 
         'Setup array plot for the X = wavelength (nm) mode  here
         Call InitArrayPlot()
@@ -838,11 +833,7 @@ Partial Public Class TORLEVO
             PBBot_label.Text = Str(Spectral(255)) & " nm"
 
             'Populate the ComboBox with the wavelengths of each pixel here
-            pixel_graph_ComboBox.Items.Clear()                      'clear the multiplot array item selector combobox
-            For i = 0 To 255
-                pixel_graph_ComboBox.Items.Insert(i, Str(Spectral(i)))     'put in the correct grating spectral data for the grating type on the board
-            Next i
-            pixel_graph_ComboBox.SelectedIndex = 0
+            ListPixelWavelengths(0)
 
             'Setup array plot for the X = wavelength (nm) mode  here
             Call InitArrayPlot()

@@ -40,14 +40,19 @@ Partial Public Class TORLEVO
         If SpectrometerModeToolStripMenuItem.Checked = True Then
             PBTop_label.Text = Str(Spectral(0)) + " nm"
             PBBot_label.Text = Str(Spectral(255)) + " nm"
-            Dim chosenpixel As Integer = pixel_graph_ComboBox.SelectedIndex
-            pixel_graph_ComboBox.Items.Clear()
-            For i = 0 To 255
-                pixel_graph_ComboBox.Items.Insert(i, Str(Spectral(i)))
-            Next i
-            pixel_graph_ComboBox.SelectedIndex = chosenpixel
+            ListPixelWavelengths(pixel_graph_ComboBox.SelectedIndex)
         End If
 
+    End Sub
+
+    ''' <summary>Fills the pixel list with each pixel's wavelength and selects the given pixel.</summary>
+    Private Sub ListPixelWavelengths(selectedpixel As Integer)
+        pixel_graph_ComboBox.Items.Clear()                      'clear the multiplot array item selector combobox
+        For i = 0 To 255
+            ' Item index equals pixel number. The text shows that pixel's wavelength.
+            pixel_graph_ComboBox.Items.Insert(i, Str(Spectral(i)))     'put in the correct grating spectral data for the grating type on the board
+        Next i
+        pixel_graph_ComboBox.SelectedIndex = selectedpixel
     End Sub
 
     Public Sub ReadWavelengthsFromEE()
