@@ -140,7 +140,6 @@ Public Class CalibrationTests
 
     <Fact>
     Public Sub AutomaticOffsetCorrectionKeepsItsSetupAfterTheDialogClosesAndSkipsOnlyTheCancelledRun()
-        Dim tick = Sub() p.Run(Sub() p.Form.Autocorrect_Timer.GetType().GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.Form.Autocorrect_Timer, {EventArgs.Empty}))
         p.Run(Sub()
                   p.Form.pixeldatatype_Label.Text = "Raw"
                   p.Click(p.Form.autocorrect_Button)
@@ -161,7 +160,7 @@ Public Class CalibrationTests
         p.Post(Sub() p.Form.dataStart_Button.PerformClick())
         Try
             p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
-            tick()
+            p.Run(Sub() p.Tick(p.Form.Autocorrect_Timer))
             p.WaitUntil(Function() My_.Forms.AutoCalRefPrompt.Visible)
             p.Run(Sub() p.Click(My_.Forms.AutoCalRefPrompt.Cancel_Button))
             p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
@@ -175,7 +174,7 @@ Public Class CalibrationTests
                       setup.coldrefprompt_CheckBox.Checked = False
                       setup.Close()
                   End Sub)
-            tick()
+            p.Run(Sub() p.Tick(p.Form.Autocorrect_Timer))
             p.WaitUntil(Function() p.Form.pixeldatatype_Label.Text = "On Plane Offset Corrected")
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Form.dataStart_Button.PerformClick())

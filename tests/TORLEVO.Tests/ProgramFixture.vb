@@ -117,6 +117,11 @@ Public Class ProgramFixture
         bar.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Fires a timer's tick now, as its interval running out would.</summary>
+    Public Sub Tick(timer As Windows.Forms.Timer)
+        timer.GetType().GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+    End Sub
+
     Public Function Control(Of T As Control)(name As String, Optional owner As Control = Nothing) As T
         Return CType(If(owner, Form).Controls.Find(name, True).Single(), T)
     End Function
