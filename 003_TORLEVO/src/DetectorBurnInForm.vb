@@ -1117,6 +1117,7 @@ Public Class DetectorBurnInForm
                 TORLEVO.Burnin_GetandPlotData(k)
                 Application.DoEvents()
             Next
+            If Application.OpenForms("TORLEVO") Is Nothing Then End 'the main form closed during burn-in: end the program here
         Loop While BurnLoopRunning
 
     End Sub

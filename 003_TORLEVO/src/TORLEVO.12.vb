@@ -592,6 +592,7 @@ Partial Public Class TORLEVO
         ' the comment on that line describes.
         If Globals.directgrabflag = 0 Then
             Call GrabDaDirectData()
+            If ProgClosing = True Then End 'the main form closed during the grab: end the program here
         Else
             Globals.directgrabflag = 2      ' after this grab display go back to data streaming
         End If

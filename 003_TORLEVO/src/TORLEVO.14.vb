@@ -242,6 +242,7 @@ Partial Public Class TORLEVO
             While OnPlaneOffsetDone = 0
                 System.Windows.Forms.Application.DoEvents()
             End While
+            If ProgClosing = True Then End 'the main form closed during the estimate: end the program here
 
             comstat = 0
             comstat = BoardComs.GetData(activeboard, ArrayBoardData.MuxDataArray)
@@ -255,6 +256,7 @@ Partial Public Class TORLEVO
             If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(0, 255, ArrayBoardData.MuxDataArray)
 
             System.Windows.Forms.Application.DoEvents()
+            If ProgClosing = True Then End
 
             For n As Integer = 0 To 255
                 Vstart1(n) = CSng(ArrayBoardData.MuxDataArray(n) / ConversionReference)
@@ -289,6 +291,7 @@ Partial Public Class TORLEVO
             If StandalonePixelStreamChartToolStripMenuItem.Checked = True Then Plot_Standalone_ArrayData(0, 255, ArrayBoardData.MuxDataArray)
 
             System.Windows.Forms.Application.DoEvents()
+            If ProgClosing = True Then End
             For j = 0 To 255
                 Vstart2(j) = CSng(ArrayBoardData.MuxDataArray(j) / ConversionReference)
             Next j

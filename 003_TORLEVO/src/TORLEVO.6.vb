@@ -555,6 +555,7 @@ Partial Public Class TORLEVO
             grab_Button.Enabled = False
 
             DataGrabLoop()
+            If ProgClosing = True Then End 'the main form closed while streaming: end the program here
 
         Else
             'if autocorrect during data stream is active and data stream is stopped then disable autocorrect
