@@ -91,9 +91,9 @@ Public Class AnalysisTests
         Dim csv = Path.Combine(p.Folder, "response.csv")
         p.Run(Sub()
                   Dim form = My_.Forms.RespUniformityForm
-                  Assert.Equal(mean, Val(form.GCAvg_Label.Text), 4)
-                  Assert.Equal(sd, Val(form.GainSTD_Label.Text), 4)
-                  Assert.Equal(gains.Max(), Val(form.GCMax_Label.Text), 4)
+                  Assert.Equal(mean, Val(form.GCAvg_Label.Text), 0.0001)
+                  Assert.Equal(sd, Val(form.GainSTD_Label.Text), 0.0001)
+                  Assert.Equal(gains.Max(), Val(form.GCMax_Label.Text), 0.0001)
                   form.BinBig_RadioButton.Checked = True
                   p.Scroll(form.plotrange_TrackBar, form.plotrange_TrackBar.Minimum)
                   form.UpdateGraphToolStripMenuItem.PerformClick()

@@ -74,7 +74,7 @@ Public Class CalibrationTests
               End Sub)
         Dim flat = Plotted()
         Assert.True(flat.Max() - flat.Min() < 0.005)
-        Assert.Equal(raw.Average(), flat.Average(), 2)
+        Assert.Equal(raw.Average(), flat.Average(), 0.005)
         p.Run(Sub() p.Form.offsetcorrlevel_CheckBox.Checked = True)
         Assert.All(Plotted(), Sub(v) Assert.InRange(v, -0.005, 0.005))
     End Sub
@@ -110,12 +110,12 @@ Public Class CalibrationTests
                   p.Scroll(p.Form.globaloffset_TrackBar, 500)
               End Sub)
         Dim scaled = Plotted()
-        Assert.Equal(plain(10) * 2 + 0.5, scaled(10), 2)
+        Assert.Equal(plain(10) * 2 + 0.5, scaled(10), 0.005)
         p.Run(Sub()
                   p.Click(p.Form.setgain2one_Button)
                   p.Click(p.Form.setoffset2zero_Button)
               End Sub)
-        Assert.Equal(plain(10), Plotted()(10), 2)
+        Assert.Equal(plain(10), Plotted()(10), 0.005)
     End Sub
 
     <Fact>

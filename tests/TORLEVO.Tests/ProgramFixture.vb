@@ -24,7 +24,7 @@ Public Class ProgramFixture
         uiThread = New Thread(AddressOf UiLoop) With {.IsBackground = True}
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
-        started.Wait()
+        If Not started.Wait(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("The program's main window was not shown within 60 s")
     End Sub
 
     Private Sub UiLoop()
@@ -162,22 +162,29 @@ Public Class ProgramFixture
                          End Function)
     End Function
 
-    ''' <summary>Checks that each file holds an 800 by 600 picture, the size the chart saves.</summary>
-    Public Shared Sub AssertChartImages(ParamArray files As String())
-        For Each f In files
-            Using image = Drawing.Image.FromFile(f)
-                Assert.Equal(New Size(800, 600), image.Size)
-            End Using
-        Next
+    ''' <summary>Checks that each file holds an 800 by 600 picture, the size the chart saves. It reads them on the UI
+    ''' thread, as all GDI+ work here runs, since libgdiplus is not safe for two threads at once.</summary>
+    Public Sub AssertChartImages(ParamArray files As String())
+        Run(Sub()
+                For Each f In files
+                    Using image = Drawing.Image.FromFile(f)
+                        Assert.Equal(New Size(800, 600), image.Size)
+                    End Using
+                Next
+            End Sub)
     End Sub
 
+    ''' <summary>Ends the program as a user does, by closing its main window, and waits until its UI thread has
+    ''' left its message loop. What the program left is then finalized here, with no other thread in libgdiplus:
+    ''' fonts left to the host's exit could make libgdiplus free a font family twice.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Run(Sub() Form.Close())
-        Catch
-        End Try
+        Run(Sub() Form.Close())
+        Dim ended = uiThread.Join(TimeSpan.FromSeconds(30))
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         File.Delete(StateFile)
         Directory.Delete(Folder, True)
+        If Not ended Then Throw New TimeoutException("The program's UI thread still ran 30 s after its main window closed")
     End Sub
 End Class
 

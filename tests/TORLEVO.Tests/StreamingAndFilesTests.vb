@@ -80,7 +80,7 @@ Public Class StreamingAndFilesTests
               End Sub)
         p.Stream(Function() DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50) <> -1)
         p.Run(Sub()
-                  Assert.Equal(p.Form.GraphArray.PeData.Y(0, 50), DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50), 2)
+                  Assert.Equal(p.Form.GraphArray.PeData.Y(0, 50), DisplayPixelStream_.Graph_Pixel_Array.PeData.Y(0, 50), 0.005)
                   DisplayPixelStream_.Close()
                   Assert.False(DisplayPixelStream_.Visible)
                   Assert.False(p.Form.StandalonePixelStreamChartToolStripMenuItem.Checked)
@@ -200,7 +200,7 @@ Public Class StreamingAndFilesTests
                   p.Answerer.Files.Enqueue(png)
                   p.Click(p.Form.savepixelchart_png_Button)
               End Sub)
-        ProgramFixture.AssertChartImages(jpg, png)
+        p.AssertChartImages(jpg, png)
     End Sub
 
     <Fact>
@@ -216,9 +216,11 @@ Public Class StreamingAndFilesTests
                   p.Click(p.Form.SavePBImage_Button)
                   p.Form.graphs_TabControl.SelectedTab = p.Form.TabPage_PixelStream
               End Sub)
-        Using image = Drawing.Image.FromFile(file)
-            Assert.True(image.Width > 0)
-        End Using
+        p.Run(Sub()
+                  Using image = Drawing.Image.FromFile(file)
+                      Assert.True(image.Width > 0)
+                  End Using
+              End Sub)
     End Sub
 
     <Fact>

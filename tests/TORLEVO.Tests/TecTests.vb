@@ -138,6 +138,6 @@ Public Class TecTests
                   p.Answerer.Files.Enqueue(png)
                   p.Click(p.Form.savetecchart_png_Button)
               End Sub)
-        ProgramFixture.AssertChartImages(jpg, png)
+        p.AssertChartImages(jpg, png)
     End Sub
 End Class
