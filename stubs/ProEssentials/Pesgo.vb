@@ -361,25 +361,25 @@ Public Class Pesgo
         Return New PointF(area.Left + fx * area.Width, area.Bottom - (y - ymin) / (ymax - ymin) * area.Height)
     End Function
 
-    ''' <summary>Made once for all charts. A font made at each paint leaves its font family to the finalizer
-    ''' thread, and libgdiplus can then free the shared family twice while a paint uses it.</summary>
-    Private Shared ReadOnly LabelFont As New Font(FontFamily.GenericSansSerif, 8), TitleFont As New Font(FontFamily.GenericSansSerif, 10, FontStyle.Bold)
-
     ''' <summary>Draws titles, the frame with its axis ranges, and each subset as a line (or bars).</summary>
     Private Sub Draw(g As Graphics, size As Size)
         g.Clear(PeColor.GraphBackground)
         Dim area = PlotArea(size)
         Dim xmin, xmax, ymin, ymax As Single
         Ranges(xmin, xmax, ymin, ymax)
-        g.DrawString(PeString.MainTitle, TitleFont, Brushes.Black, 5, 3)
-        g.DrawString(PeString.SubTitle, LabelFont, Brushes.Black, 5, 20)
-        g.DrawRectangle(Pens.Black, area)
-        g.DrawString(PeString.XAxisLabel, LabelFont, Brushes.Black, area.Left + area.Width \ 2 - 30, area.Bottom + 18)
-        g.DrawString(PeString.YAxisLabel, LabelFont, Brushes.Black, 2, area.Top - 14)
-        g.DrawString(ymax.ToString("G4"), LabelFont, Brushes.Black, 2, area.Top)
-        g.DrawString(ymin.ToString("G4"), LabelFont, Brushes.Black, 2, area.Bottom - 10)
-        g.DrawString(xmin.ToString("G4"), LabelFont, Brushes.Black, area.Left, area.Bottom + 2)
-        g.DrawString(xmax.ToString("G4"), LabelFont, Brushes.Black, area.Right - 30, area.Bottom + 2)
+        ' The family is disposed here too: left to the finalizer thread, it is freed there while a paint may
+        ' be using libgdiplus fonts, which is not safe.
+        Using family = FontFamily.GenericSansSerif, font As New Font(family, 8), titleFont As New Font(family, 10, FontStyle.Bold)
+            g.DrawString(PeString.MainTitle, titleFont, Brushes.Black, 5, 3)
+            g.DrawString(PeString.SubTitle, font, Brushes.Black, 5, 20)
+            g.DrawRectangle(Pens.Black, area)
+            g.DrawString(PeString.XAxisLabel, font, Brushes.Black, area.Left + area.Width \ 2 - 30, area.Bottom + 18)
+            g.DrawString(PeString.YAxisLabel, font, Brushes.Black, 2, area.Top - 14)
+            g.DrawString(ymax.ToString("G4"), font, Brushes.Black, 2, area.Top)
+            g.DrawString(ymin.ToString("G4"), font, Brushes.Black, 2, area.Bottom - 10)
+            g.DrawString(xmin.ToString("G4"), font, Brushes.Black, area.Left, area.Bottom + 2)
+            g.DrawString(xmax.ToString("G4"), font, Brushes.Black, area.Right - 30, area.Bottom + 2)
+        End Using
         Dim bars = PePlot.Method = SGraphPlottingMethod.Bar OrElse PePlot.Method = SGraphPlottingMethod.ColumnsFromZeroXY
         For s = 0 To PeData.Subsets - 1
             Dim color = PeColor.SubsetColors(s)

@@ -126,16 +126,19 @@ Public Class ProgramFixture
         Return CType(If(owner, Form).Controls.Find(name, True).Single(), T)
     End Function
 
-    ''' <summary>A second connection to the simulated board, to read back what the program set.</summary>
+    ''' <summary>A second connection to the simulated board, to read back what the program set. It runs on the UI
+    ''' thread, between the program's own transfers, since the board has one reply pipe for both.</summary>
     Public Function ReadBoard(Of T)(fn As Func(Of ArrayBoardR6, T)) As T
-        Dim board As New ArrayBoardR6
-        board.SetErrorDialogState(0)
-        board.Connect_Boards()
-        Try
-            Return fn(board)
-        Finally
-            board.Close_Boards()
-        End Try
+        Return Run(Function()
+                       Dim board As New ArrayBoardR6
+                       board.SetErrorDialogState(0)
+                       board.Connect_Boards()
+                       Try
+                           Return fn(board)
+                       Finally
+                           board.Close_Boards()
+                       End Try
+                   End Function)
     End Function
 
     Public Function BoardSettings() As Integer()
@@ -180,6 +183,8 @@ Public Class ProgramFixture
     Public Sub Dispose() Implements IDisposable.Dispose
         Run(Sub() Form.Close())
         Dim ended = uiThread.Join(TimeSpan.FromSeconds(30))
+        Form = Nothing
+        Answerer = Nothing
         GC.Collect()
         GC.WaitForPendingFinalizers()
         File.Delete(StateFile)
