@@ -52,10 +52,10 @@ Public Class AnalysisTests
     Public Sub DetectorImpedanceRowsFollowTheBiasSweep()
         Dim csv = Path.Combine(p.Folder, "impedance.csv"), bmp = Path.Combine(p.Folder, "impedance.png")
         p.Answerer.Answers.Enqueue("Yes")
-        p.Post(Sub() p.Form.EstimateAndDisplayDetectorImpedancesToolStripMenuItem.PerformClick())
+        Dim returned = p.Post(Sub() p.Form.EstimateAndDisplayDetectorImpedancesToolStripMenuItem.PerformClick())
         p.WaitUntil(Function() My_.Forms.ROICOffsetCalNOSkim.Visible)
         p.Run(Sub() p.Click(My_.Forms.ROICOffsetCalNOSkim.OK_Button))
-        p.WaitUntil(Function() My_.Forms.DetectorImpedancesForm.Visible, 120)
+        p.WaitUntil(Function() returned.IsSet AndAlso My_.Forms.DetectorImpedancesForm.Visible, 120)
         p.Run(Sub()
                   Dim form = My_.Forms.DetectorImpedancesForm
                   Assert.Equal(Trim(Str(TintTime * 1000000)), form.IntTimeUsed_Label.Text)
@@ -181,7 +181,7 @@ Public Class AnalysisTests
                                          b.TECooler_Read_TEC_Setpoint(0, setpoint)
                                          Return setpoint
                                      End Function))
-        p.Post(Sub() p.Click(My_.Forms.DetectorBurnInForm.Burnin_start_Button))
+        Dim returned = p.Post(Sub() p.Click(My_.Forms.DetectorBurnInForm.Burnin_start_Button))
         p.WaitUntil(Function() My_.Forms.DetectorBurnInForm.loopstatus_Label.Text = "Loop is RUNNING")
         p.Run(Sub()
                   p.Tick(My_.Forms.DetectorBurnInForm.Elapsed_Timer)
@@ -193,13 +193,9 @@ Public Class AnalysisTests
                   p.Click(My_.Forms.DetectorBurnInForm.Burnin_stop_Button)
                   Assert.Equal("Loop is STOPPED", My_.Forms.DetectorBurnInForm.loopstatus_Label.Text)
               End Sub)
-        p.WaitUntil(Function() Not BurnLoopRunning_())
+        p.WaitUntil(Function() returned.IsSet)
         p.Run(Sub() My_.Forms.DetectorBurnInForm.Close())
     End Sub
-
-    Private Function BurnLoopRunning_() As Boolean
-        Return CBool(My_.Forms.DetectorBurnInForm.GetType().GetField("BurnLoopRunning", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).GetValue(My_.Forms.DetectorBurnInForm))
-    End Function
 
     <Fact>
     Public Sub AboutShowsTitleVersionAndCopyright()

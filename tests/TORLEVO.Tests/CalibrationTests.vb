@@ -157,7 +157,7 @@ Public Class CalibrationTests
                   p.Click(p.Form.autoOffset_Button)
                   Assert.Equal("Auto Offset Correct ON", p.Form.autoOffset_Button.Text)
               End Sub)
-        p.Post(Sub() p.Form.dataStart_Button.PerformClick())
+        Dim returned = p.Post(Sub() p.Form.dataStart_Button.PerformClick())
         Try
             p.WaitUntil(Function() GetDataLoopActiveFlag = 1)
             p.Run(Sub() p.Tick(p.Form.Autocorrect_Timer))
@@ -178,6 +178,7 @@ Public Class CalibrationTests
             p.WaitUntil(Function() p.Form.pixeldatatype_Label.Text = "On Plane Offset Corrected")
         Finally
             p.Run(Sub() If GetDataLoopActiveFlag = 1 Then p.Form.dataStart_Button.PerformClick())
+            p.WaitUntil(Function() returned.IsSet)
         End Try
         Assert.True(p.BoardCoefficients().Max() > 50)
         Assert.Equal("Auto Offset Correct OFF", p.Run(Function() p.Form.autoOffset_Button.Text))

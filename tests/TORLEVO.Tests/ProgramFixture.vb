@@ -54,8 +54,11 @@ Public Class ProgramFixture
     End Function
 
     ''' <summary>Starts a step on the UI thread without waiting (a loop that runs until stopped). It runs from a
-    ''' one-shot timer tick, as a click would, rather than inside the invoke that hands it over.</summary>
-    Public Sub Post(action As Action)
+    ''' one-shot timer tick, as a click would, rather than inside the invoke that hands it over. The event returned
+    ''' is set once the step has returned: a loop still on the UI thread's stack runs the later steps inside its own
+    ''' DoEvents, and ends the program when the main window closes.</summary>
+    Public Function Post(action As Action) As ManualResetEventSlim
+        Dim returned As New ManualResetEventSlim
         Form.BeginInvoke(New MethodInvoker(Sub()
                                                Dim once As New Windows.Forms.Timer With {.Interval = 1}
                                                AddHandler once.Tick, Sub()
@@ -66,37 +69,41 @@ Public Class ProgramFixture
                                                                          Catch ex As Exception
                                                                              posted = ex
                                                                          End Try
+                                                                         returned.Set()
                                                                      End Sub
                                                once.Start()
                                            End Sub))
-    End Sub
+        Return returned
+    End Function
 
     Private posted As Exception
 
-    ''' <summary>Waits until a condition, read on the UI thread, holds.</summary>
+    ''' <summary>Waits until a condition, read on the UI thread, holds. A posted step's exception is thrown here.</summary>
     Public Sub WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 30)
         Dim deadline = DateTime.Now.AddSeconds(seconds)
-        While Not Run(condition)
+        Do
+            Dim met = Run(condition)
             If posted IsNot Nothing Then
                 Dim ex = posted
                 posted = Nothing
                 Throw New Exception("In a posted step: " & ex.ToString(), ex)
             End If
+            If met Then Return
             If DateTime.Now > deadline Then Throw New TimeoutException("Condition not met in time")
             Thread.Sleep(20)
-        End While
+        Loop
     End Sub
 
     ''' <summary>Starts streaming once, runs the step given (if any) once it runs, streams until the condition holds, then stops.</summary>
     Public Sub Stream(until As Func(Of Boolean), Optional whileStreaming As Action = Nothing)
-        Post(Sub() Click(Form.dataStart_Button))
+        Dim returned = Post(Sub() Click(Form.dataStart_Button))
         Try
             WaitUntil(Function() GetDataLoopActiveFlag = 1)
             If whileStreaming IsNot Nothing Then Run(whileStreaming)
             WaitUntil(until)
         Finally
             Run(Sub() If GetDataLoopActiveFlag = 1 Then Click(Form.dataStart_Button))
-            WaitUntil(Function() Form.dataStart_Button.Text = "Start")
+            WaitUntil(Function() returned.IsSet)
         End Try
     End Sub
 
