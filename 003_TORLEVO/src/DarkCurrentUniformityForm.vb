@@ -154,6 +154,7 @@ Public Class DarkCurrentUniformityForm
         ImageSize.Width = 774   'Offset to not take the window frame and title bar
         ImageSize.Height = 494   'Offset to not take the window frame and title bar
         Dim myimage As New Bitmap(ImageSize.Width, ImageSize.Height, mygraph)
+        mygraph.Dispose()
         Dim memoryimage As Graphics = Graphics.FromImage(myimage)
         ' The +8 and +54 offsets are measured from the window's outer corner on screen. Whatever
         ' is on screen there is copied, including any window that overlaps this one.

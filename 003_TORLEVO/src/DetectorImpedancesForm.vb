@@ -181,6 +181,7 @@ Public Class DetectorImpedancesForm
 
         Dim bmp As Bitmap
         bmp = New Bitmap(printsize.Width, printsize.Height, printgraph)
+        printgraph.Dispose()
 
         Dim screen As Graphics = Graphics.FromImage(bmp)
         screen.CopyFromScreen(Me.Location.X + 8, Me.Location.Y + 54, 0, 0, printsize)

@@ -595,6 +595,7 @@ Public Class RespUniformityForm
         size1.Width = 774
         size1.Height = 494
         Dim barcodeImage As Bitmap = New Bitmap(size1.Width, size1.Height, sf)
+        sf.Dispose()
         Dim graphic As Graphics = Graphics.FromImage(barcodeImage)
         ' capture screen of form to bitmap
         graphic.CopyFromScreen(MyBase.Location.X + 8, MyBase.Location.Y + 54, 0, 0, size1)
