@@ -40,6 +40,7 @@ Public Class ArrayBoardDLL_Test_VB
         numboards = BoardComs.Connect_Boards()
         ' With no board found, nothing is read and the fields keep their previous values.
         If (Not numboards = 0) Then
+            Try
             ' Every call uses board index 0, so only the first connected board is queried.
             fresult = BoardComs.ReadBoardInfo(0, VID, PID, Descript, Manuf, bserial, fwnumb, brdrev, TECInst)
 
@@ -57,13 +58,14 @@ Public Class ArrayBoardDLL_Test_VB
             ' The two header bytes form a big-endian length, high byte first; for example
             ' LenBytes(0)=1 and LenBytes(1)=44 give 1*256+44 = 300 characters.
             strlength = LenBytes(0) * 256 + LenBytes(1)
+            If (strlength > 2000) Then strlength = 2000
 
             fresult = BoardComs.EEPROM_UserData_Read(0, 0, strlength, EEbytearray)
 
             eepromtext = System.Text.Encoding.ASCII.GetString(EEbytearray)
             ' EEbytearray is a field reused across clicks, so bytes past strlength may be left
-            ' from an earlier read; Substring keeps only the stored text. It throws if strlength
-            ' is over the 2001 bytes decoded.
+            ' from an earlier read; Substring keeps only the stored text. strlength is held to
+            ' the 2000-byte text area, as in TORLEVO.
             eepromtext = eepromtext.Substring(0, strlength)
             eeprom_textBox.Text = eepromtext
 
@@ -75,7 +77,9 @@ Public Class ArrayBoardDLL_Test_VB
             fresult = BoardComs.TECooler_ReadA2D_Data(0, 4, 4, TECData)
             ' Boards are closed before the fields are filled, so the display uses only values
             ' already read.
+            Finally
             fresult = BoardComs.Close_Boards()
+            End Try
 
 
             vid_textBox.Text = VID

@@ -45,6 +45,19 @@ Public Class QueryBoardTests
     End Sub
 
     <Fact>
+    Public Sub ErasedTextLengthIsHeldToTheTextArea()
+        Dim board As New ArrayBoardR6
+        board.Connect_Boards()
+        board.EEPROM_UserData_Write(0, 2000, 2, {CByte(255), CByte(255)})
+        board.Close_Boards()
+        Using answerer As New DialogAnswerer(form)
+            CType(Find("Query_Board_button"), Button).PerformClick()
+            Assert.Empty(answerer.Messages)
+        End Using
+        Assert.StartsWith(Text, Find("eeprom_textBox").Text)
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesEveryBox()
         CType(Find("Query_Board_button"), Button).PerformClick()
         CType(Find("ClearQuery_button"), Button).PerformClick()
