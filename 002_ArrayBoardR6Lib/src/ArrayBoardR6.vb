@@ -100,6 +100,7 @@ Public Class ArrayBoardR6
             If showboardcomerrors = True Then
                 MsgBox("NO DEVICES CONNECTED", MsgBoxStyle.Exclamation, "USB Device Count")
             End If
+            lst.Free()
             Return 0 ' return code if no USB devices detected
         End If
 
@@ -125,7 +126,7 @@ Public Class ArrayBoardR6
                 boardcount = boardcount + 1
             End If
             ' break after finding max # of boards for this application
-            If cntr > 15 Then Exit While
+            If cntr >= 15 Then Exit While
             cntr = cntr + 1
             ' Stops once eight boards are held, the size of USBboard.
             If boardcount > 7 Then Exit While
@@ -135,6 +136,7 @@ Public Class ArrayBoardR6
             If showboardcomerrors = True Then
                 MsgBox("No Array Boards Found!", MsgBoxStyle.Exclamation, "Array Board Count")
             End If
+            lst.Free()
             Return 0 ' return code if no correct USB board detected
         Else
             ' Founddevices is the highest board index, so the count is one more. For example,
@@ -358,6 +360,9 @@ Public Class ArrayBoardR6
             If showboardcomerrors = True Then
                 MsgBox("USB wrong # bytes Readback error in GetDataFrames", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
+            USBboard(boardnumber).QueryPipe(0, 1, pipeInfo)
+            pipetimouts(0) = 250
+            USBboard(boardnumber).SetPipePolicy(pipeInfo.PipeId, PIPE_POLICY.PIPE_TRANSFER_TIMEOUT, 4, pipetimouts)
             Return 0
         End If
         stoptime = Timer
@@ -414,6 +419,9 @@ Public Class ArrayBoardR6
             If showboardcomerrors = True Then
                 MsgBox("USB wrong # bytes Readback error in GetDataFrames_ExtTrigger", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
+            USBboard(boardnumber).QueryPipe(0, 1, pipeInfo)
+            pipetimouts(0) = 250
+            USBboard(boardnumber).SetPipePolicy(pipeInfo.PipeId, PIPE_POLICY.PIPE_TRANSFER_TIMEOUT, 4, pipetimouts)
             Return 0
         End If
         stoptime = Timer
@@ -616,14 +624,14 @@ Public Class ArrayBoardR6
             For i = 0 To 511
                 xx(i) = bytearray(i + ptr)
             Next
-            EEPROM_Internal_Write(boardnumber, startaddress + ptr, 512, xx)
+            If EEPROM_Internal_Write(boardnumber, startaddress + ptr, 512, xx) = 0 Then Return 0
             ptr = ptr + 512
         Next
         If numbytesinlastchunk > 0 Then
             For i = 0 To numbytesinlastchunk - 1
                 xx(i) = bytearray(i + ptr)
             Next
-            EEPROM_Internal_Write(boardnumber, startaddress + ptr, numbytesinlastchunk, xx)
+            If EEPROM_Internal_Write(boardnumber, startaddress + ptr, numbytesinlastchunk, xx) = 0 Then Return 0
         End If
         Return 1
     End Function
@@ -754,14 +762,14 @@ Public Class ArrayBoardR6
         Dim numbytesinlastchunk As Integer = numbytes - (howmanychunks * 512)
         Dim ptr As Integer = 0
         For cnt = 1 To howmanychunks
-            EEPROM_Internal_Read(boardnumber, startaddress + ptr, 512, xx)
+            If EEPROM_Internal_Read(boardnumber, startaddress + ptr, 512, xx) = 0 Then Return 0
             For i = 0 To 511
                 bytearray(i + ptr) = xx(i)
             Next
             ptr = ptr + 512
         Next
         If numbytesinlastchunk > 0 Then
-            EEPROM_Internal_Read(boardnumber, startaddress + ptr, numbytesinlastchunk, xx)
+            If EEPROM_Internal_Read(boardnumber, startaddress + ptr, numbytesinlastchunk, xx) = 0 Then Return 0
             For i = 0 To numbytesinlastchunk - 1
                 bytearray(i + ptr) = xx(i)
             Next
@@ -1097,7 +1105,7 @@ Public Class ArrayBoardR6
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
         ' TEC replies carry the subcommand echo in byte 2. The failure codes are 2 for echo, 3 for
         ' NACK and 4 for a wrong length.
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 80)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 80)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Power", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1139,7 +1147,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 82)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 82)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_ReadA2D_Data", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1171,7 +1179,7 @@ Public Class ArrayBoardR6
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
         ' This reply carries its subcommand echo in byte 1 and the error code in byte 2, unlike
         ' the other TEC replies, which use byte 2 for the echo.
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(1) = 69)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(1) = 69)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error in TECooler_Read_Errorcode", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1214,7 +1222,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 83)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 83)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Set_TEC_Setpoint", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1250,7 +1258,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 68)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 68)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Read_TEC_Setpoint", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1280,7 +1288,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 84)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 84)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Store_TEC_Setpoint", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1315,7 +1323,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 76)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 76)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Restore_TEC_Setpoint", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1345,7 +1353,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 85)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 85)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Read_TEC_Status", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1392,7 +1400,7 @@ Public Class ArrayBoardR6
         pipeID = &H81
         BytestoRead = 64
         USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-        If (Not (USBReadBuffer(0) = 79)) And (Not (USBReadBuffer(2) = 81)) Then
+        If (Not (USBReadBuffer(0) = 79)) Or (Not (USBReadBuffer(2) = 81)) Then
             If showboardcomerrors = True Then
                 MsgBox("USB Command Readback error  in TECooler_Query", MsgBoxStyle.Exclamation, "USB Communication Error")
             End If
@@ -1783,7 +1791,7 @@ Public Class ArrayBoardR6
             BytestoRead = 576
             USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
             ' In the "SOD" path the echo and length are judged on the second, 576-byte read.
-            If Not (USBReadBuffer(576) = 84) Then
+            If Not (USBReadBuffer(512) = 84) Then
                 If showboardcomerrors = True Then
                     MsgBox("USB Command Readback error in Configure_Trigger", MsgBoxStyle.Exclamation, "USB Communication Error")
                 End If
@@ -1841,7 +1849,7 @@ Public Class ArrayBoardR6
             pipeID = &H81
             BytestoRead = 576
             USBboard(boardnumber).ReadPipe(pipeID, USBReadBuffer, BytestoRead, BytesTransferred, IntPtr.Zero)
-            If Not (USBReadBuffer(576) = 116) Then
+            If Not (USBReadBuffer(512) = 116) Then
                 If showboardcomerrors = True Then
                     MsgBox("USB Command Readback error in ConfigureTriggerDelay", MsgBoxStyle.Exclamation, "USB Communication Error")
                 End If
