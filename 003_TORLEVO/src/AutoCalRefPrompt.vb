@@ -25,10 +25,13 @@ Public Class AutoCalRefPrompt
     End Sub
 
     ''' <summary>
-    ''' Any close releases the waiting caller; closing by the title bar leaves
-    ''' autocorrect_calcanceled at 0.
+    ''' Any close releases the waiting caller; closing by the title bar counts
+    ''' as a cancel.
     ''' </summary>
     Private Sub AutoCalRefPrompt_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If ProceedwithCorrection <> 2 Then
+            autocorrect_calcanceled = 1
+        End If
         autocorrect_waitforpromptfinish = 1
     End Sub
 

@@ -166,6 +166,13 @@ Public Class CalibrationTests
             p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
             Assert.Equal(1, autocorrect_calcanceled)
             Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
+            ' Closing the prompt by its title bar cancels too.
+            p.Run(Sub() p.Tick(p.Form.Autocorrect_Timer))
+            p.WaitUntil(Function() My_.Forms.AutoCalRefPrompt.Visible)
+            p.Run(Sub() My_.Forms.AutoCalRefPrompt.Close())
+            p.WaitUntil(Function() autocorrect_waitforpromptfinish = 1)
+            Assert.Equal(1, autocorrect_calcanceled)
+            Assert.All(p.BoardCoefficients(), Sub(c) Assert.Equal(0, CInt(c)))
             p.Run(Sub()
                       p.Click(p.Form.autocorrect_Button)
                       Dim setup = My_.Forms.AutoCorrection
