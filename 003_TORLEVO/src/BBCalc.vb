@@ -107,7 +107,7 @@ Public Class BBCalc
         Dim i As Integer
 
         bbcgraph.PeConfigure.PrepareImages = True
-        bbcgraph.PeData.Points = 110
+        bbcgraph.PeData.Points = 112
         bbcgraph.PeData.ScaleForYData = 0
 
         wave = 0.0000005
@@ -137,7 +137,7 @@ Public Class BBCalc
                 ' the 0.05 µm sample step.
                 wl_peak = wavelen_array(i) * 1000000.0
             End If
-            bbcgraph.PeData.X(0, i) = wavelen_array(i) + 0.00000005
+            bbcgraph.PeData.X(0, i) = wavelen_array(i)
             bbcgraph.PeData.Y(0, i) = flux_array(i)
         Next i
 
@@ -225,7 +225,7 @@ Public Class BBCalc
         'determine delta lambda
         Deltalambda = (lambda2 - lambda1) / 10000
         'perform trapezoidal integration
-        subsetsum = (Deltalambda / 2) * (Planck_W(lambda1, temperature) - Planck_W(lambda2, temperature))
+        subsetsum = (Deltalambda / 2) * (Planck_W(lambda1, temperature) + Planck_W(lambda2, temperature))
         intsum = 0.0
         ' Each term is radiance times a step in meters, so the per-meter unit cancels. The 0.0001
         ' that follows turns per m^2 into per cm^2. A 3 to 5 µm band uses steps of 2E-10 m.
@@ -253,7 +253,7 @@ Public Class BBCalc
         'determine delta lambda
         Deltalambda = (lambda2 - lambda1) / 10000
         'perform trapezoidal integration
-        subsetsum = (Deltalambda / 2) * (Planck_P(lambda1, temperature) - Planck_P(lambda2, temperature))
+        subsetsum = (Deltalambda / 2) * (Planck_P(lambda1, temperature) + Planck_P(lambda2, temperature))
         intsum = 0.0
         For L = lambda1 To lambda2 Step Deltalambda
             intsum = intsum + (Deltalambda * Planck_P(L, temperature))
