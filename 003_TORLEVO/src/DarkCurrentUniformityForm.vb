@@ -159,6 +159,7 @@ Public Class DarkCurrentUniformityForm
         ' The +8 and +54 offsets are measured from the window's outer corner on screen. Whatever
         ' is on screen there is copied, including any window that overlaps this one.
         memoryimage.CopyFromScreen(Me.Location.X + 8, Me.Location.Y + 54, 0, 0, ImageSize)
+        memoryimage.Dispose()
 
         'Use the Save File Dialog Control in the ToolBox, "Dialogs" Tab
         ' Create an instance of the dialog control and set its properties.
@@ -173,11 +174,11 @@ Public Class DarkCurrentUniformityForm
 
         ' Displays the dialog to select file to be saved to. 
         If fileDialog.ShowDialog() = DialogResult.OK Then
-            ' Only the last three characters of the name are checked, case-sensitively. A name
-            ' ending in "JPG" or ".jpeg" falls to Case Else and nothing is written.
-            ImageFormat = Trim(Strings.Right(fileDialog.FileName, 3))
+            ' The file extension chooses the format, and the match ignores case. An unrecognised
+            ' extension falls to Case Else and nothing is written.
+            ImageFormat = LCase(Path.GetExtension(fileDialog.FileName)).TrimStart("."c)
             Select Case ImageFormat
-                Case "jpg"
+                Case "jpg", "jpeg"
                     ' Get image codec for JPG.
                     Dim Jpeg As ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
                     Dim EncoderQuality As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
@@ -191,12 +192,13 @@ Public Class DarkCurrentUniformityForm
                     myimage.Save(fileDialog.FileName, System.Drawing.Imaging.ImageFormat.Png)
                 Case "bmp"
                     myimage.Save(fileDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
-                Case "tif"
+                Case "tif", "tiff"
                     myimage.Save(fileDialog.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
                 Case Else
                     MsgBox("Can't Determine File Format Based on File Extension Used", vbCritical, "File NOT Written")
             End Select
         End If
+        myimage.Dispose()
     End Sub
 
     ' https://msdn.microsoft.com/en-us/library/system.drawing.imaging.imagecodecinfo(v=vs.110).aspx
