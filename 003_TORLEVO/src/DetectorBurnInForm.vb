@@ -1165,9 +1165,9 @@ Public Class DetectorBurnInForm
 
         If savefile.ShowDialog() = DialogResult.OK Then
             filelen = Len(savefile.FileName)
-            ' The last four characters are dropped as the extension. For example, "run.abd" gives
+            ' The extension, if any, is dropped. For example, "run.abd" gives
             ' base "run" and files "run_Board0.abd", "run_Board1.abd" and so on.
-            modfile = Strings.Left(savefile.FileName, filelen - 4)
+            modfile = Strings.Left(savefile.FileName, filelen - Len(Path.GetExtension(savefile.FileName)))
 
             datafilename_TextBox.Text = modfile + "_BoardX"
 
