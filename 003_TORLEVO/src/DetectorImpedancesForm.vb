@@ -185,6 +185,7 @@ Public Class DetectorImpedancesForm
 
         Dim screen As Graphics = Graphics.FromImage(bmp)
         screen.CopyFromScreen(Me.Location.X + 8, Me.Location.Y + 54, 0, 0, printsize)
+        screen.Dispose()
 
         Dim sf As New SaveFileDialog
         Dim ext As String = ""
@@ -199,13 +200,12 @@ Public Class DetectorImpedancesForm
         If (sf.ShowDialog() = DialogResult.OK) Then
 
             'save the file
-            ext = Trim(Microsoft.VisualBasic.Right(sf.FileName, 3))
-            ' Only the last three characters of the file name choose the format, and the match is
-            ' case-sensitive. "shot.JPG" or "shot.jpeg" falls to Case Else, and no file is
-            ' written.
+            ext = LCase(Path.GetExtension(sf.FileName)).TrimStart("."c)
+            ' The file extension chooses the format, and the match ignores case. An unrecognised
+            ' extension falls to Case Else, and no file is written.
             Select Case ext
 
-                Case "jpg"
+                Case "jpg", "jpeg"
                     Dim imageCode As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
                     Dim encoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
                     Dim encoderParams = New System.Drawing.Imaging.EncoderParameters(1)
@@ -222,7 +222,7 @@ Public Class DetectorImpedancesForm
                 Case "bmp"
                     bmp.Save(sf.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
 
-                Case "tif"
+                Case "tif", "tiff"
                     bmp.Save(sf.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
 
                 Case Else
@@ -230,6 +230,8 @@ Public Class DetectorImpedancesForm
             End Select
 
         End If
+
+        bmp.Dispose()
 
     End Sub
 
