@@ -608,11 +608,10 @@ Public Class RespUniformityForm
 
         If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            ' Format comes from the last three characters of the file name, not the chosen filter;
-            ' ".jpeg" or ".tiff" give "peg" or "iff" and reach the message below, so no file is
-            ' written.
-            ext = Trim(Strings.Right(saveFileDialog1.FileName, 3))
-            If ext = "jpg" Then
+            ' Format comes from the file extension, in any case, not the chosen filter; an
+            ' unrecognised extension reaches the message below, so no file is written.
+            ext = LCase(Path.GetExtension(saveFileDialog1.FileName)).TrimStart("."c)
+            If ext = "jpg" Or ext = "jpeg" Then
                 Dim jgpEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
                 Dim myEncoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
                 Dim myEncoderParameters As New EncoderParameters(1)
@@ -627,7 +626,7 @@ Public Class RespUniformityForm
             ElseIf ext = "bmp" Then
                 barcodeImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
 
-            ElseIf ext = "tif" Then
+            ElseIf ext = "tif" Or ext = "tiff" Then
                 barcodeImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
 
             Else
@@ -638,6 +637,9 @@ Public Class RespUniformityForm
 
         End If
 
+        saveFileDialog1.Dispose()
+        graphic.Dispose()
+        barcodeImage.Dispose()
 
     End Sub
 
