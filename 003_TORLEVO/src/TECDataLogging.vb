@@ -52,9 +52,9 @@ Public Class TECDataLogging
             'we selected one hurray.
             TECdatafileincrement = 1   'always starts at one when we set a new file name.
             len2 = Len(TECDataFileSave.FileName)
-            ' This drops the last four characters and assumes a ".tec" style extension. For
+            ' This drops the extension, if there is one. For
             ' example, "C:\data\run.tec" becomes "C:\data\run".
-            TECbasedatafilename = Microsoft.VisualBasic.Left(TECDataFileSave.FileName, len2 - 4)
+            TECbasedatafilename = Microsoft.VisualBasic.Left(TECDataFileSave.FileName, len2 - Len(System.IO.Path.GetExtension(TECDataFileSave.FileName)))
 
             'We need to parse the filename in order to have the directory and base file name. 
 
@@ -71,7 +71,7 @@ Public Class TECDataLogging
             j = stringarrayfilename.Length
 
             TECbasenameprefix = stringarrayfilename(j - 1)
-            TECbasenameprefix = Microsoft.VisualBasic.Left(TECbasenameprefix, TECbasenameprefix.Length - 4)
+            TECbasenameprefix = Microsoft.VisualBasic.Left(TECbasenameprefix, TECbasenameprefix.Length - Len(System.IO.Path.GetExtension(TECbasenameprefix)))
 
             TECsavetodir_Label.Text = TECsave2directory
             TECbasename_Label.Text = TECbasenameprefix
@@ -92,13 +92,13 @@ Public Class TECDataLogging
 
             If TECdatafileincrement < 10 Then
                 ' Str gives a positive number a leading space, so Right keeps only the digits. For
-                ' example, 7 becomes "run007.tec" and 42 becomes "run042.tec". From 1000 on, only
-                ' the last three digits are kept, so 1234 gives "run234.tec".
+                ' example, 7 becomes "run007.tec" and 42 becomes "run042.tec". From 1000 on, all
+                ' digits are kept, so 1234 gives "run1234.tec".
                 TECDataFileName = TECbasedatafilename & "00" & Microsoft.VisualBasic.Right(Str(TECdatafileincrement), 1) & ".tec"
             ElseIf TECdatafileincrement < 100 And TECdatafileincrement > 9 Then
                 TECDataFileName = TECbasedatafilename & "0" & Microsoft.VisualBasic.Right(Str(TECdatafileincrement), 2) & ".tec"
             Else
-                TECDataFileName = TECbasedatafilename & Microsoft.VisualBasic.Right(Str(TECdatafileincrement), 3) & ".tec"
+                TECDataFileName = TECbasedatafilename & Trim(Str(TECdatafileincrement)) & ".tec"
             End If
 
             ' The number is bumped after the name is built, so the next Grab, even after Cancel,
