@@ -150,12 +150,12 @@ Partial Public Class TORLEVO
             GraphArray.Cursor = Cursors.WaitCursor
             DisplayPixelStream.Graph_Pixel_Array.Cursor = Cursors.WaitCursor
             filelen = Len(OpenFileDialogInput.FileName)
-            ' The last four characters are taken as the extension, so "run.tec" becomes "run.csv";
+            ' The extension is replaced, so "run.tec" becomes "run.csv";
             ' an existing CSV of that name is overwritten.
-            InputFileName = Strings.Left(OpenFileDialogInput.FileName, (filelen - 4))
+            InputFileName = Strings.Left(OpenFileDialogInput.FileName, (filelen - Len(Path.GetExtension(OpenFileDialogInput.FileName))))
             InputFileName = InputFileName & ".csv"
-            InputFileStream = New BinaryReader(File.OpenRead(OpenFileDialogInput.FileName))
             Using OutputFileStream As New StreamWriter(InputFileName)
+                InputFileStream = New BinaryReader(File.OpenRead(OpenFileDialogInput.FileName))
                 tecsetpoint = InputFileStream.ReadSingle()
                 OutputFileStream.WriteLine("Initial TEC Setpoint, " & Str(tecsetpoint) & ", deg C")
                 timeinterval2prnt = InputFileStream.ReadSingle()
@@ -446,6 +446,10 @@ Partial Public Class TORLEVO
                 ' and stops the streaming loop.
                 Exit Sub
             End If
+            If (triggerEnabled = 1) And (comstat <> 1) Then
+                index = index - 1       'no valid trigger, grab this frame again
+                Continue For
+            End If
             For p = 0 To 255
                 ' The Integer sums hold as long as pixel values stay below about 35.7 million
                 ' (Integer.MaxValue / 60 frames).
@@ -465,11 +469,11 @@ Partial Public Class TORLEVO
         If (BoardSettingsArray(2) = 0) Then
             For i = 0 To 255  'Was oncardcoeff
                 ' Mean minus pixel value: a mean of 1000 and a pixel of 980 give 20.
-                OffsetCoeff(activeboard, i) = arraymean_cold(activeboard) - pointarray(i) 'Create coefficients for the post calibration data
+                OffsetCoeff(activeboard, i) = arraymean_cold(activeboard) - ArrayMeanData(i) 'Create coefficients for the post calibration data
             Next
         Else
             For k = 0 To 255  'Was oncardcoeff
-                OffsetCoeff(activeboard, (255 - k)) = arraymean_cold(activeboard) - pointarray(k) 'Create coefficients for the post calibration data
+                OffsetCoeff(activeboard, (255 - k)) = arraymean_cold(activeboard) - ArrayMeanData(k) 'Create coefficients for the post calibration data
             Next
         End If
         'This is the Final Mean value that is offset corrected. It will be initialized to zero unless the Correct to actual offset level is selected.
@@ -536,6 +540,10 @@ Partial Public Class TORLEVO
                 grab_Button.Enabled = True
                 Exit Sub
             End If
+            If (triggerEnabled = 1) And (comstat <> 1) Then
+                index = index - 1       'no valid trigger, grab this frame again
+                Continue For
+            End If
             For p = 0 To 255
                 ArrayMeanData(p) = ArrayMeanData(p) + pointarray(p)
             Next
@@ -549,13 +557,13 @@ Partial Public Class TORLEVO
         If (BoardSettingsArray(2) = 0) Then
             For i = 0 To 255
                 ' A mean of 1000, a gain of 1.02 and a pixel of 980 give 1000 - 999.6 = 0.4.
-                OffsetCoeff(activeboard, i) = arraymean_cold(activeboard) - (GainCoeff_Shadowcopy(i) * pointarray(i)) 'Create coefficients for the post calibration data
+                OffsetCoeff(activeboard, i) = arraymean_cold(activeboard) - (GainCoeff_Shadowcopy(i) * ArrayMeanData(i)) 'Create coefficients for the post calibration data
             Next
         Else
             For k = 0 To 255
                 ' In the mirrored branch the gain is taken by readout index k while the
                 ' coefficient goes to slot 255 - k.
-                OffsetCoeff(activeboard, (255 - k)) = arraymean_cold(activeboard) - (GainCoeff_Shadowcopy(k) * pointarray(k)) 'Create coefficients for the post calibration data
+                OffsetCoeff(activeboard, (255 - k)) = arraymean_cold(activeboard) - (GainCoeff_Shadowcopy(k) * ArrayMeanData(k)) 'Create coefficients for the post calibration data
             Next
         End If
     End Sub
@@ -609,6 +617,10 @@ Partial Public Class TORLEVO
                 datastreaming_PictureBox.BackColor = Color.Red
                 grab_Button.Enabled = True
                 Exit Sub
+            End If
+            If (triggerEnabled = 1) And (comstat <> 1) Then
+                index = index - 1       'no valid trigger, grab this frame again
+                Continue For
             End If
             For p = 0 To 255
                 coldreferencedata(p) = coldreferencedata(p) + pointarray(p)

@@ -72,6 +72,16 @@ Public Class CalibrationTests
                   p.Click(p.Form.postprocess_offsetonly_Button)
                   p.Click(My_.Forms.PostOffsetCal.OK_Button)
               End Sub)
+        ' Each coefficient takes the pixel's mean over the averaged frames to the array mean.
+        Dim mean = p.ReadBoard(Function(b)
+                                   Dim sum(255) As Double, data(255) As Integer
+                                   For n = 1 To 60
+                                       b.GetData(0, data)
+                                       For i = 0 To 255 : sum(i) += data(i) / 60 : Next
+                                   Next
+                                   Return sum
+                               End Function)
+        p.Run(Sub() Assert.All(Enumerable.Range(0, 256), Sub(i) Assert.InRange(OffsetCoeff(0, i) + mean(i) - arraymean_cold(0), -2.5, 2.5)))
         Dim flat = Plotted()
         Assert.True(flat.Max() - flat.Min() < 0.005)
         Assert.Equal(raw.Average(), flat.Average(), 0.005)
