@@ -60,6 +60,11 @@ Partial Public Class TORLEVO
                 Exit Sub
             End If
 
+            If (Globals.triggerEnabled = 1) And (Globals.comstat <> 1) Then
+                j = j - 1       'no valid trigger, grab this frame again
+                Continue For
+            End If
+
             For i = 0 To 255
 
                 Globals.hotreferencedata(i) = Globals.hotreferencedata(i) + data(i)
@@ -331,6 +336,7 @@ Partial Public Class TORLEVO
             DisplayPixelStream.Graph_Pixel_Array.Refresh()            '4/23/09
 
             pixeldatatype_Label.Text = "Post Process Gain and Offset Corrected"     '8/11/11
+            Globals.GainCorrected = True
 
         End If
 
@@ -343,9 +349,13 @@ Partial Public Class TORLEVO
     Private Sub Settings_Save2EEPROM_Button_Click(sender As Object, e As EventArgs) Handles Settings_Save2EEPROM_Button.Click, SaveBoardRuntimeSettingsToEEPROMToolStripMenuItem.Click
         If Globals.NumBoards = 0 Then Exit Sub
         Globals.comstat = 0     '6/9/11
-        ' The message below is shown whatever comstat this call returns.
+        ' The message below depends on the comstat this call returns.
         Globals.comstat = BoardComs.StoreToEEPROM(Globals.activeboard)
-        MsgBox("Board Runtime Settings stored to Board's EEPROM", MsgBoxStyle.Information, "Save Board Runtime Settings to EEPROM")
+        If Globals.comstat = 1 Then
+            MsgBox("Board Runtime Settings stored to Board's EEPROM", MsgBoxStyle.Information, "Save Board Runtime Settings to EEPROM")
+        Else
+            MsgBox("Board Runtime Settings could not be stored to Board's EEPROM", MsgBoxStyle.Critical, "Save Board Runtime Settings to EEPROM")
+        End If
     End Sub
 
     Private Sub Settings_RestoreFromEEPROM_Button_Click(sender As Object, e As EventArgs) Handles Settings_RestoreFromEEPROM_Button.Click, RestoreBoardSettingsFromEEPROMToBoardRuntimeMemoryToolStripMenuItem.Click
