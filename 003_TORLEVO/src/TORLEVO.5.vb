@@ -114,13 +114,11 @@ Partial Public Class TORLEVO
         End If
 
         If extTriggerState(activeboard) = 0 Then
-            extTriggerState(activeboard) = 1
-            exttrigger_Button.Text = "Set External Trigger Out to Logic '0'"
-            triggerstate_Label.Text = "Output Trigger State = 1"
-        Else
-            extTriggerState(activeboard) = 0
             exttrigger_Button.Text = "Set External Trigger Out to Logic '1'"
             triggerstate_Label.Text = "Output Trigger State = 0"
+        Else
+            exttrigger_Button.Text = "Set External Trigger Out to Logic '0'"
+            triggerstate_Label.Text = "Output Trigger State = 1"
         End If
 
 
