@@ -182,11 +182,11 @@ Partial Public Class TORLEVO
                         Exit Do
                     End If
                     If Strings.Left(dasbpmapline, 1) <> "*" Then  'if the line does NOT have a '*' at the beginning
-                        ' Each non-header line must hold at least two comma-separated fields. Any
+                        ' A non-header line with fewer than two comma-separated fields is skipped. Any
                         ' nonzero status marks the pixel named in the first field, and a status of
                         ' 0 is skipped without being counted.
                         dasbpmapsplit = Split(dasbpmapline, ",")
-                        If Val(dasbpmapsplit(1)) <> 0 Then  'if second (bad pixel) field entry is not zero 
+                        If UBound(dasbpmapsplit) >= 1 AndAlso Val(dasbpmapsplit(1)) <> 0 Then  'if second (bad pixel) field entry is not zero 
                             dasphantom = Val(dasbpmapsplit(0))
                             badpixelcount += 1 'increment badpixelcount
                             ' The 17th bad entry ends reading, and the first 16 stay marked and

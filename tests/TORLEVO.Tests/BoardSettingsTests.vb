@@ -73,6 +73,7 @@ Public Class BoardSettingsTests
                   Assert.Equal({" 5", " 9", "---"}, {p.Form.BP00_label.Text, p.Form.BP01_label.Text, p.Form.BP02_label.Text})
                   p.Answerer.Files.Enqueue(map)
                   p.Click(p.Form.WriteBadPixelMapFile_Button)
+                  File.AppendAllText(map, Environment.NewLine)
                   p.Click(p.Form.ClearBadPixelMap_Button)
                   Assert.Equal("---", p.Form.BP00_label.Text)
                   p.Answerer.Files.Enqueue(map)
