@@ -17,11 +17,11 @@ Partial Public Class TORLEVO
     ''' data when requested, and runs a pending autocorrection.
     ''' </summary>
     Private Sub DataGrabLoop()
-        ' This counter is never reset inside the loop, so a fifth failed triggered read in one
-        ' streaming session stops it.
+        ' This counter resets on each good triggered read, so a fifth consecutive failed
+        ' triggered read stops streaming.
         Dim igettrigfail As Integer = 0 'unsucessful ext trigger data read counter - too many - assume missed triggers
-        ' This counter is never reset inside the loop, so a fifth failed read in one streaming
-        ' session stops it.
+        ' This counter resets on each good read, so a fifth consecutive failed read stops
+        ' streaming.
         Dim igetdatafail As Integer = 0 'unsucessful data read counter - a couple of these are OK - too many - assume sync error
         Dim pixelcomp_cnt As Integer = 0
         Dim trigpolarity_dummy As Integer
@@ -41,10 +41,10 @@ Partial Public Class TORLEVO
 
             If triggerEnabled = 1 Then
                 comstat = BoardComs.GetData_ExtTrigger(activeboard, ArrayBoardData.MuxDataArray, ArrayBoardData.TrigPolarity_Readback)
-                If comstat <> 1 Then igettrigfail = igettrigfail + 1
+                If comstat <> 1 Then igettrigfail = igettrigfail + 1 Else igettrigfail = 0
             Else
                 comstat = BoardComs.GetData(activeboard, ArrayBoardData.MuxDataArray)
-                If comstat <> 1 Then igetdatafail = igetdatafail + 1
+                If comstat <> 1 Then igetdatafail = igetdatafail + 1 Else igetdatafail = 0
             End If
 
             ' A comstat other than 1 counts as a failed read.
