@@ -61,10 +61,11 @@ Partial Public Class TORLEVO
 
         'Create the CSV File
         filenamelength = Len(OpenFD.FileName)
-        ' The last four characters are replaced, so "run.abd" becomes "run.csv".
-        filename = Strings.Left(OpenFD.FileName, filenamelength - 4)
+        ' The extension is replaced, so "run.abd" becomes "run.csv".
+        filename = Strings.Left(OpenFD.FileName, filenamelength - Len(Path.GetExtension(OpenFD.FileName)))
         filename = filename & ".csv"
-        Dim br As New BinaryReader(File.OpenRead(OpenFD.FileName))
+        Try
+        Using br As New BinaryReader(File.OpenRead(OpenFD.FileName))
         Using sw As New StreamWriter(filename)
             'Read and Write information
             tempstring = br.ReadString()
@@ -423,7 +424,7 @@ Partial Public Class TORLEVO
             ' Each frame record is 8 bytes of prefix (a grab time or count, then a trigger value)
             ' plus 256 four-byte pixel values, so 1032 bytes. For example, 10,320 bytes left after
             ' the header gives 10 frames.
-            numpoints = (br.BaseStream.Length - slicepoint) / (256 * 4 + 8)
+            numpoints = (br.BaseStream.Length - slicepoint) \ (256 * 4 + 8)
 
             If bloodytrigger = 1 Then
                 If grabbedtype = 0 Or grabbedtype = 2 Then
@@ -504,9 +505,12 @@ Partial Public Class TORLEVO
         End Using
 
         br.Close()
+        End Using
+        Finally
         Cursor = Cursors.Default
         GraphArray.Cursor = Cursors.Default
         DisplayPixelStream.Graph_Pixel_Array.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
