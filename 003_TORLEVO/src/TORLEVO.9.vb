@@ -26,7 +26,7 @@ Partial Public Class TORLEVO
         ofd.Title = "Select Filename to Covert To CSV"
         If ofd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            Dim br As New BinaryReader(File.OpenRead(ofd.FileName))
+            Using br As New BinaryReader(File.OpenRead(ofd.FileName))
             ' The form is shown before filling. The first line replaces any earlier text, so
             ' opening a second file clears the previous header.
             HeaderInfoForm.Show()
@@ -307,6 +307,7 @@ Partial Public Class TORLEVO
             End If
             HeaderInfoForm.headerinfo_TextBox.AppendText(Environment.NewLine)
             br.Close()
+            End Using
 
         End If
     End Sub
