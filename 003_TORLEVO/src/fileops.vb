@@ -98,10 +98,9 @@ Public Class fileops
         If (DataFileSave.ShowDialog() = DialogResult.OK) Then
             datafileincrement = 1
             Len2Strip = Len(DataFileSave.FileName)
-            ' Drops the last four characters, assuming a four-character extension such as ".abd".
-            ' For example, "C:\data\run.abd" gives "C:\data\run", the base that numbered file
-            ' names are built on.
-            basedatafilename = Microsoft.VisualBasic.Left(DataFileSave.FileName, Len2Strip - 4)
+            ' Drops the extension, if there is one, such as ".abd". For example, "C:\data\run.abd"
+            ' gives "C:\data\run", the base that numbered file names are built on.
+            basedatafilename = Microsoft.VisualBasic.Left(DataFileSave.FileName, Len2Strip - Len(System.IO.Path.GetExtension(DataFileSave.FileName)))
             ' Split returns a new array that replaces the 31-slot one. Its last element is the
             ' file name and the rest are folder parts.
             FilePath = Split(DataFileSave.FileName, "\")
@@ -113,7 +112,7 @@ Public Class fileops
             Next
             Index = FilePath.Length
             basenameprefix = FilePath(Index - 1)
-            basenameprefix = Microsoft.VisualBasic.Left(basenameprefix, basenameprefix.Length - 4)
+            basenameprefix = Microsoft.VisualBasic.Left(basenameprefix, basenameprefix.Length - Len(System.IO.Path.GetExtension(basenameprefix)))
             savetodir_Label.Text = save2directory
             basename_Label.Text = basenameprefix
             datadescriptdialog.Show()
@@ -134,14 +133,14 @@ Public Class fileops
             DatagrabFlag = 1
             ' Builds a three-digit, zero-padded suffix. Str puts a leading space before positive
             ' numbers, so Right keeps only the digits: 7 gives "007", 42 gives "042" and 123 gives
-            ' "123". From 1000 on, Right keeps only the last three digits, so 1001 gives "001".
+            ' "123". From 1000 on, all digits are kept, so 1001 gives "1001".
             If datafileincrement < 10 Then
                 DataFileName = basedatafilename + "00" + Microsoft.VisualBasic.Right(Str(datafileincrement), 1) + ".abd"
             Else
                 If datafileincrement < 100 And datafileincrement > 9 Then
                     DataFileName = basedatafilename + "0" + Microsoft.VisualBasic.Right(Str(datafileincrement), 2) + ".abd"
                 Else
-                    DataFileName = basedatafilename + Microsoft.VisualBasic.Right(Str(datafileincrement), 3) + ".abd"
+                    DataFileName = basedatafilename + Trim(Str(datafileincrement)) + ".abd"
                 End If
             End If
             ' The counter advances after the name is built, so the next grab writes the next
@@ -310,9 +309,8 @@ Public Class fileops
 
         If e.KeyChar = Chr(13) Then
             ' Val reads the leading number, so "12abc" gives 12 and "" gives 0. Int drops any
-            ' fraction, and the result is clamped to at least 1. Values beyond the Integer range
-            ' make CInt throw.
-            Globals.frames2grab = CInt(Int(Val(frames2grab_TextBox.Text)))
+            ' fraction, and the result is clamped to the range 1 to Integer.MaxValue.
+            Globals.frames2grab = CInt(Math.Max(1, Math.Min(Int(Val(frames2grab_TextBox.Text)), Integer.MaxValue)))
             If Globals.frames2grab < 1 Then Globals.frames2grab = 1
             framecount_Label.Text = Str(Globals.frames2grab)
             Application.DoEvents()
@@ -323,7 +321,7 @@ Public Class fileops
     Private Sub frames2grab_TextBox_TextChanged(sender As Object, e As EventArgs) Handles frames2grab_TextBox.TextChanged
 
         ' Parses on every edit, with the same rules as the Enter-key handler.
-        Globals.frames2grab = CInt(Int(Val(frames2grab_TextBox.Text)))
+        Globals.frames2grab = CInt(Math.Max(1, Math.Min(Int(Val(frames2grab_TextBox.Text)), Integer.MaxValue)))
         If Globals.frames2grab < 1 Then Globals.frames2grab = 1
         framecount_Label.Text = Str(Globals.frames2grab)
         Application.DoEvents()

@@ -159,11 +159,15 @@ Public Class StreamingAndFilesTests
                   ops().Close()
                   p.Form.DisplayDataAcquisitionDialogToolStripMenuItem.PerformClick()
                   Assert.True(ops().grabdata_Button.Enabled)
+                  grab("99999999999")
+                  Assert.Equal(Integer.MaxValue, frames2grab)
                   grab("2")
+                  datafileincrement = 1000 ' as after 999 grabs
               End Sub)
         p.Stream(Function() ops().grabdata_Button.Enabled, Sub() p.Click(ops().grabdata_Button))
+        Assert.True(IO.File.Exists(Path.Combine(p.Folder, "blank1000.abd")))
         p.Run(Sub()
-                  Assert.Equal("", header(Path.Combine(p.Folder, "blank001.abd"), "DESCRIPTION:"))
+                  Assert.Equal("", header(Path.Combine(p.Folder, "blank1000.abd"), "DESCRIPTION:"))
                   p.Form.chargewell_ComboBox.SelectedIndex = 7
                   ops().Close()
               End Sub)
