@@ -738,8 +738,8 @@ Partial Public Class TORLEVO
             debug_pixel_ComboBox.Items.Insert(debuggloop, Str(debuggloop))
             debug_coeff_ComboBox.Items.Insert(debuggloop, Str(debuggloop))
         Next
-        debug_pixel_ComboBox.SelectedItem = 0
-        debug_coeff_ComboBox.SelectedItem = 0
+        debug_pixel_ComboBox.SelectedIndex = 0
+        debug_coeff_ComboBox.SelectedIndex = 0
         Application.DoEvents()
 
     End Sub
