@@ -696,16 +696,16 @@ Partial Public Class TORLEVO
 
         If SFD1.ShowDialog() = DialogResult.OK Then
             'Get which format to save to from the file extension
-            SaveFormatVar = Trim(Microsoft.VisualBasic.Right(SFD1.FileName, 3))
+            SaveFormatVar = LCase(Path.GetExtension(SFD1.FileName)).TrimStart("."c)
             'Set the saveformat to the one that is selected here
             Select Case SaveFormatVar
-                Case "jpg"
+                Case "jpg", "jpeg"
                     Pushbroom_PictureBox.Image.Save(SFD1.FileName, ImageFormat.Jpeg)
                 Case "png"
                     Pushbroom_PictureBox.Image.Save(SFD1.FileName, ImageFormat.Png)
                 Case "bmp"
                     Pushbroom_PictureBox.Image.Save(SFD1.FileName, ImageFormat.Bmp)
-                Case "tif"
+                Case "tif", "tiff"
                     Pushbroom_PictureBox.Image.Save(SFD1.FileName, ImageFormat.Tiff)
                 Case Else
                     MsgBox("Can't Determine File Format Based on File Extension Used", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "File NOT Written")
