@@ -1,7 +1,7 @@
 Imports System.IO
 Imports My_ = TORLEVO.My.MyProject
 
-''' <summary>Issue: spectrometer mode, analysis windows, burn-in and About; figures checked against independent sums.</summary>
+''' <summary>Spectrometer mode, analysis windows, burn-in and About; figures checked against independent sums.</summary>
 <Collection("Program")>
 Public Class AnalysisTests
     Private ReadOnly p As ProgramFixture

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Issue: board settings, trigger, EEPROM and board identity. Each checks what the board reads back.</summary>
+''' <summary>Board settings, trigger, EEPROM and board identity. Each checks what the board reads back.</summary>
 <Collection("Program")>
 Public Class BoardSettingsTests
     Private ReadOnly p As ProgramFixture

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports My_ = TORLEVO.My.MyProject
 
-''' <summary>Issue: calibration and automatic offset correction; each checks the coefficients and the corrected frame.</summary>
+''' <summary>Calibration and automatic offset correction; each checks the coefficients and the corrected frame.</summary>
 <Collection("Program")>
 Public Class CalibrationTests
     Private ReadOnly p As ProgramFixture

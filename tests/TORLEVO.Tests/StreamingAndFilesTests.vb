@@ -1,7 +1,7 @@
 Imports System.IO
 Imports TORLEVO
 
-''' <summary>Issue: connection, streaming, data files and images, through the main form's controls.</summary>
+''' <summary>Connection, streaming, data files and images, through the main form's controls.</summary>
 <Collection("Program")>
 Public Class StreamingAndFilesTests
     Private ReadOnly p As ProgramFixture

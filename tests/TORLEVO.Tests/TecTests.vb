@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Issue: TEC power, setpoint, monitoring and logging, on the simulated board's cooler.</summary>
+''' <summary>TEC power, setpoint, monitoring and logging, on the simulated board's cooler.</summary>
 <Collection("Program")>
 Public Class TecTests
     Private ReadOnly p As ProgramFixture
