@@ -588,15 +588,15 @@ Public Class RespUniformityForm
     End Sub
 
     Private Sub PrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PrintToolStripMenuItem.Click
-        Dim sf As Graphics
-        sf = Me.CreateGraphics
+        Dim formGraphics As Graphics
+        formGraphics = Me.CreateGraphics
         Dim size1 As Size
         size1 = Me.Size ' size of form
         size1.Width = 774
         size1.Height = 494
-        Dim barcodeImage As Bitmap = New Bitmap(size1.Width, size1.Height, sf)
-        sf.Dispose()
-        Dim graphic As Graphics = Graphics.FromImage(barcodeImage)
+        Dim formImage As Bitmap = New Bitmap(size1.Width, size1.Height, formGraphics)
+        formGraphics.Dispose()
+        Dim graphic As Graphics = Graphics.FromImage(formImage)
         ' capture screen of form to bitmap
         graphic.CopyFromScreen(MyBase.Location.X + 8, MyBase.Location.Y + 54, 0, 0, size1)
         Dim saveFileDialog1 As New SaveFileDialog()
@@ -612,22 +612,22 @@ Public Class RespUniformityForm
             ' unrecognised extension reaches the message below, so no file is written.
             ext = LCase(Path.GetExtension(saveFileDialog1.FileName)).TrimStart("."c)
             If ext = "jpg" Or ext = "jpeg" Then
-                Dim jgpEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
+                Dim jpgEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
                 Dim myEncoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
                 Dim myEncoderParameters As New EncoderParameters(1)
                 ' JPEG quality 95 on the 0..100 scale.
                 Dim myEncoderParameter As New EncoderParameter(myEncoder, 95)
                 myEncoderParameters.Param(0) = myEncoderParameter
-                barcodeImage.Save(saveFileDialog1.FileName, jgpEncoder, myEncoderParameters)
+                formImage.Save(saveFileDialog1.FileName, jpgEncoder, myEncoderParameters)
 
             ElseIf ext = "png" Then
-                barcodeImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Png)
+                formImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Png)
 
             ElseIf ext = "bmp" Then
-                barcodeImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+                formImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
 
             ElseIf ext = "tif" Or ext = "tiff" Then
-                barcodeImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
+                formImage.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
 
             Else
                 MsgBox("Can't Determine File Format Based on File Extension Used", MsgBoxStyle.Critical, "File NOT Written")
@@ -639,7 +639,7 @@ Public Class RespUniformityForm
 
         saveFileDialog1.Dispose()
         graphic.Dispose()
-        barcodeImage.Dispose()
+        formImage.Dispose()
 
     End Sub
 

@@ -161,7 +161,7 @@ Partial Public Class TORLEVO
     Private Sub ReadBadPixelMapFile_Button_Click(sender As Object, e As EventArgs) Handles ReadBadPixelMapFile_Button.Click
         Dim dasbpmapline As String
         Dim dasbpmapsplit(12) As String
-        Dim dasphantom As Integer
+        Dim dasbadpixelnumber As Integer
         Dim readbpmapfiledlg As New OpenFileDialog
 
         readbpmapfiledlg.Filter = "Bad Pixel Map Data File (*.bpm)|*.bpm|All files (*.*)|*.*"
@@ -187,7 +187,7 @@ Partial Public Class TORLEVO
                         ' 0 is skipped without being counted.
                         dasbpmapsplit = Split(dasbpmapline, ",")
                         If UBound(dasbpmapsplit) >= 1 AndAlso Val(dasbpmapsplit(1)) <> 0 Then  'if second (bad pixel) field entry is not zero 
-                            dasphantom = Val(dasbpmapsplit(0))
+                            dasbadpixelnumber = Val(dasbpmapsplit(0))
                             badpixelcount += 1 'increment badpixelcount
                             ' The 17th bad entry ends reading, and the first 16 stay marked and
                             ' displayed. The count rises once per bad line, so a pixel listed
@@ -196,12 +196,12 @@ Partial Public Class TORLEVO
                                 MsgBox("Greater than 16 bad pixels not allowed!", MsgBoxStyle.Exclamation, "Bad Pixel Limit Exceeded")
                                 Exit Do
                             End If
-                            BadPixelMap(0, dasphantom) = 1 'set the pixel bad
+                            BadPixelMap(0, dasbadpixelnumber) = 1 'set the pixel bad
                             ' Row 1 of BadPixelMap mirrors row 0: pixel p in left-to-right order
                             ' is index 255 - p in right-to-left order. For example, pixel 3 is
                             ' also marked at row 1 index 252. Every edit must set or clear both
                             ' rows together.
-                            BadPixelMap(1, 255 - dasphantom) = 1
+                            BadPixelMap(1, 255 - dasbadpixelnumber) = 1
                         End If
                     End If
                 Loop While dasbpmapline IsNot Nothing

@@ -28,11 +28,11 @@ Partial Public Class TORLEVO
         Dim datamode As Integer
         Dim grabbedtype As Integer
         Dim GrabInterval As Single
-        Dim handypixel As Integer
+        Dim wavelengthmode As Integer
         Dim numpoints As Long, counter As Long
         Dim pixelcounter As Integer
         Dim pixelcounter2 As Integer
-        Dim bloodytrigger As Integer
+        Dim exttriggerflag As Integer
         Dim triggervoltage As Integer
         Dim conversionfactor As Integer
         Dim firstcoefficient As Single
@@ -227,8 +227,8 @@ Partial Public Class TORLEVO
                 sw.WriteLine("Detector Bias Value (Volts):," + tempstring)
             End If
 
-            bloodytrigger = br.ReadInt32()
-            If (bloodytrigger = 1) Then
+            exttriggerflag = br.ReadInt32()
+            If (exttriggerflag = 1) Then
                 tempstring = "Yes"
             Else
                 tempstring = "No"
@@ -332,7 +332,7 @@ Partial Public Class TORLEVO
             ' label and how pixels are read: 0 reads Int32 counts and divides them by the
             ' conversion factor, anything else reads Single values as they are.
             datamode = br.ReadInt32()
-            handypixel = br.ReadInt32()
+            wavelengthmode = br.ReadInt32()
 
             firstcoefficient = br.ReadSingle()
             secondcoefficient = br.ReadSingle()
@@ -350,8 +350,8 @@ Partial Public Class TORLEVO
             sw.WriteLine(tempstring)
             For pixelcounter = 0 To 255
                 tempstring = Str(br.ReadInt32())
-                ' A nonzero handypixel adds the pixel's wavelength to each label.
-                If handypixel = 0 Then
+                ' A nonzero wavelengthmode adds the pixel's wavelength to each label.
+                If wavelengthmode = 0 Then
                     sw.WriteLine("Pixel" + Str(pixelcounter) + "," + tempstring)
                 Else
                     sw.WriteLine("Pixel" + Str(pixelcounter) + " (" + Trim(Str(wl(pixelcounter))) + " nm)," + tempstring)
@@ -368,7 +368,7 @@ Partial Public Class TORLEVO
                 ' floating-point division, so a conversion factor of 0 yields Infinity or NaN
                 ' rather than an exception.
                 tempstring = Str(br.ReadSingle() / conversionfactor)
-                If handypixel = 0 Then
+                If wavelengthmode = 0 Then
                     sw.WriteLine("Pixel" + Str(pixelcounter) + "," + tempstring)
                 Else
                     sw.WriteLine("Pixel" + Str(pixelcounter) + " (" + Trim(Str(wl(pixelcounter))) + " nm)," + tempstring)
@@ -384,7 +384,7 @@ Partial Public Class TORLEVO
 
             For pixelcounter = 0 To 255
                 tempstring = Str(br.ReadSingle())
-                If handypixel = 0 Then
+                If wavelengthmode = 0 Then
                     sw.WriteLine("Pixel" + Str(pixelcounter) + "," + tempstring)
                 Else
                     sw.WriteLine("Pixel" + Str(pixelcounter) + " (" + Trim(Str(wl(pixelcounter))) + " nm)," + tempstring)
@@ -426,7 +426,7 @@ Partial Public Class TORLEVO
             ' the header gives 10 frames.
             numpoints = (br.BaseStream.Length - slicepoint) \ (256 * 4 + 8)
 
-            If bloodytrigger = 1 Then
+            If exttriggerflag = 1 Then
                 If grabbedtype = 0 Or grabbedtype = 2 Then
                     sw.Write("GrabTime(sec), Trig Edge (R=1, F=0), Frame#,")
                 Else
@@ -440,7 +440,7 @@ Partial Public Class TORLEVO
                 End If
             End If
 
-            If handypixel = 0 Then
+            If wavelengthmode = 0 Then
                 For pixelcounter = 0 To 255
                     sw.Write("Pixel" + Trim(Str(pixelcounter)) + ",")
                 Next
@@ -461,7 +461,7 @@ Partial Public Class TORLEVO
 
             ' Frame numbers in the CSV start at 1.
             For counter = 1 To numpoints
-                If bloodytrigger = 1 Then
+                If exttriggerflag = 1 Then
                     If grabbedtype = 0 Or grabbedtype = 2 Then
                         tempstring = Str(br.ReadSingle())
                         ' The trigger value is always read to consume the 8-byte prefix, but it is

@@ -30,7 +30,7 @@ Partial Public Class TORLEVO
         DGrabData.D_triggerenabled = triggerEnabled
         DGrabData.D_CompleteFlag = 0            'clear flag that reports data grab is complete
         Dim tempvar As Double = 0.0
-        Dim wrotePBPreFullTotal As Boolean
+        Dim tecpollingwaschecked As Boolean
         Dim abdoutput As IO.BinaryWriter
 
         'Add error checking for working before going into the main part of the sub
@@ -64,8 +64,8 @@ Partial Public Class TORLEVO
         If SFD1.ShowDialog() = DialogResult.OK Then                 'sets the save filename for the data to be read to HD
 
             'Do not poll TEC while grabbing directly to HD - DO NOT REMOVE
-            wrotePBPreFullTotal = TEC_Polling_CheckBox.Checked      'set a flag to equal the present CheckSate of Poll TEC checkbox
-            ' The previous checkbox state is kept in wrotePBPreFullTotal and put back at both
+            tecpollingwaschecked = TEC_Polling_CheckBox.Checked      'set a flag to equal the present CheckSate of Poll TEC checkbox
+            ' The previous checkbox state is kept in tecpollingwaschecked and put back at both
             ' exits after the dialog was accepted.
             TEC_Polling_CheckBox.Checked = False                    'Uncheck the checkbox to disable the TEC polling
 
@@ -215,7 +215,7 @@ Partial Public Class TORLEVO
                 Directgrab_Button.ForeColor = Color.Black
                 directgrabflag = 0
                 DirectGrabMenuState(True)       'restore TORLEVO menu now grabbing completed
-                TEC_Polling_CheckBox.Checked = wrotePBPreFullTotal              'restore the polling state before starting the direct grab
+                TEC_Polling_CheckBox.Checked = tecpollingwaschecked              'restore the polling state before starting the direct grab
                 DataGrabWait.Hide()
                 Me.Cursor = Cursors.Default
                 GraphArray.Cursor = Cursors.Default
@@ -231,7 +231,7 @@ Partial Public Class TORLEVO
             ' Frames per second is truncated to two decimals. For example, 500 frames over 2.5 s
             ' gives 200.
             grabspeed_TextBox.Text = Str(Int((DGrabData.D_frames2grab / DGrabData.D_tdelta * 100)) / 100)
-            TEC_Polling_CheckBox.Checked = wrotePBPreFullTotal              'restore the polling state before starting the direct grab
+            TEC_Polling_CheckBox.Checked = tecpollingwaschecked              'restore the polling state before starting the direct grab
 
             'Close the entire file being written and clean up all the memory in use in this subroutine here
             DataGrabWait.Hide()
