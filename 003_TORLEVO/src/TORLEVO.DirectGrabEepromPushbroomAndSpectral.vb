@@ -429,9 +429,11 @@ Partial Public Class TORLEVO
         Dim ByteArray2(1) As Byte
 
         writestring = EEPROM_TextBox.Text
-        ' lengthvar counts characters, and the same number is used as the byte count written
-        ' below.
-        lengthvar = writestring.Length
+        ' lengthvar counts the UTF-8 bytes written below, held to the 2000-byte text area.
+        lengthvar = System.Text.Encoding.UTF8.GetByteCount(writestring)
+        If lengthvar > 2000 Then
+            lengthvar = 2000
+        End If
         'write the text to the EEPROM
         ByteArray = System.Text.Encoding.UTF8.GetBytes(writestring)
         'convert the length of the string to 2 bytes here
@@ -488,7 +490,7 @@ Partial Public Class TORLEVO
             Exit Sub
         End If
 
-        Dim ByteArray(2000) As Byte
+        Dim CharArray(1999) As Char
         Dim n1 As Integer = 0
         Dim SFD1 = New OpenFileDialog
         SFD1.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
@@ -507,13 +509,12 @@ Partial Public Class TORLEVO
                     If n1 > 1999 Then    'limit reading to 2000 character string length in EEPROM location
                         Exit Do
                     End If
-                    ' Each character read is stored as one byte.
-                    ByteArray(n1) = sr.Read()
+                    CharArray(n1) = ChrW(sr.Read())
                     n1 += 1
                 Loop
                 sr.Close()
                 'Set the EEPROM_textbox to the string read from the file
-                EEPROM_TextBox.Text = System.Text.Encoding.UTF8.GetString(ByteArray)
+                EEPROM_TextBox.Text = New String(CharArray, 0, n1)
             End Using
 
             'Write only the text in the text box to the EEPROM for the array board

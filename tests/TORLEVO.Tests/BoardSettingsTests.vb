@@ -211,6 +211,16 @@ Public Class BoardSettingsTests
                                      Return System.Text.Encoding.ASCII.GetString(bytes)
                                  End Function)
         Assert.Equal(text, stored)
+        Dim file = Path.Combine(p.Folder, "eeprom.txt")
+        Dim filetext = "PbSe 256 px, 1–5 µm, λ/Δλ 100"
+        IO.File.WriteAllText(file, filetext)
+        p.Run(Sub()
+                  p.Answerer.Files.Enqueue(file)
+                  p.Click(p.Form.EE_storeFile_Button)
+                  p.Click(p.Form.EE_ClearTextBox_Button)
+                  p.Click(p.Form.EE_Read_Button)
+                  Assert.Equal(filetext, p.Form.EEPROM_TextBox.Text)
+              End Sub)
     End Sub
 
     <Fact>
