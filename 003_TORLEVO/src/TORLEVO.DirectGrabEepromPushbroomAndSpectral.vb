@@ -429,13 +429,13 @@ Partial Public Class TORLEVO
         Dim ByteArray2(1) As Byte
 
         writestring = EEPROM_TextBox.Text
+        'write the text to the EEPROM
+        ByteArray = System.Text.Encoding.UTF8.GetBytes(writestring)
         ' lengthvar counts the UTF-8 bytes written below, held to the 2000-byte text area.
-        lengthvar = System.Text.Encoding.UTF8.GetByteCount(writestring)
+        lengthvar = ByteArray.Length
         If lengthvar > 2000 Then
             lengthvar = 2000
         End If
-        'write the text to the EEPROM
-        ByteArray = System.Text.Encoding.UTF8.GetBytes(writestring)
         'convert the length of the string to 2 bytes here
         lb = lengthvar Mod 256
         rb = CByte((lengthvar - lb) / 256)
